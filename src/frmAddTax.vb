@@ -1,0 +1,66 @@
+Option Strict Off
+Option Explicit On
+Public Class frmAddTax
+    Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
+        ' Both fields are required. Each is limited to 30 characters, and the name is forced to
+        ' upper case by the text box.
+        If txtTax.Text = "" Then
+            MessageBox.Show("You must enter a taxonomy name", "Required", MessageBoxButtons.OK)
+            Exit Sub
+        End If
+        If txtBd.Text = "" Then
+            MessageBox.Show("You must enter a brief description", "Required", MessageBoxButtons.OK)
+            Exit Sub
+        End If
+        Call DoAddTax()
+        Me.Close()
+    End Sub
+    Private Sub DoAddTax()
+        Try
+            '#5 NAME (FREE TEXT): .01 Required X(30)
+            Dim rpcName As String
+            Dim Data As String = ""
+
+            rpcName = "BGO PUT CATALOG"
+
+            Dim fileNumber As String = "9002226"
+            Dim fields As String = ""
+
+            Dim iens As String
+            Dim flags As String
+            Dim Value As String
+            Dim rtnval As String
+
+            ' "+1," asks for a new entry rather than updating an existing one.
+            iens = "+1,"
+            flags = "" 'this kind of denotes whether data is being added or deleted
+
+
+            Data = clsRPMSFunction.BuildUpdateString(Data, "9002226", ".01", txtTax.Text, "", "")
+            Data = clsRPMSFunction.BuildUpdateString(Data, "9002226", ".02", txtBd.Text, "", "")
+            ' Only the date part of Today, its first space-separated piece, is converted to
+            ' internal form.
+            Data = clsRPMSFunction.BuildUpdateString(Data, "9002226", ".09", clsRPMSDate.VBDateConvertertoIFM(clsRPMSFunction.GetPiece(Today, " ", 1, "")), "", "")
+            Data = clsRPMSFunction.BuildUpdateString(Data, "9002226", ".12", "32", "", "")
+            Data = clsRPMSFunction.BuildUpdateString(Data, "9002226", ".14", "B", "", "") 'SC?
+            Data = clsRPMSFunction.BuildUpdateString(Data, "9002226", ".15", "9999999.05", "", "")
+
+            clsRPMSData.UpdateFileMan("A", fileNumber, "", "", iens, Data)
+
+            ' Failure is detected from the returned table in BniLib.sTablePass, not from an
+            ' exception.
+            BniLib.bError = clsRPMSFunction.LookForError(BniLib.sTablePass)
+
+            If BniLib.bError = False Then
+                ' This flag is set only on success, so the caller can tell a saved taxonomy from a
+                ' cancelled one.
+                BniLib.bFormSaved = True
+                Me.Close()
+            Else
+                MessageBox.Show("Error Adding Taxonomy", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
+        Catch ex As Exception
+            clsRPMSUtil.GenericError(ex, BniLib.sRPC)
+        End Try
+    End Sub
+End Class

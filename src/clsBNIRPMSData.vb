@@ -106,4 +106,21 @@ Public Class clsBNIRPMSData
         End Try
     End Sub
 #End Region
+#Region "Background Reports"
+    ''' <summary>
+    ''' Queues a report that BuildReportRPC built; the server prepares it in the background and
+    ''' Report Status fetches it.
+    ''' </summary>
+    Public Shared Sub QueueReport(ByVal sCall As String)
+        Try
+            sRPC = sCall
+            sOption = "Generic"
+            sTablePass = "ReportQueued"
+            clsRPMSData.CheckTable(sTablePass, sOption, "2")
+            MessageBox.Show("Your Report has been Queued, check Report Status for its Output", "Queued", MessageBoxButtons.OK)
+        Catch ex As Exception
+            clsRPMSUtil.GenericError(ex, sRPC)
+        End Try
+    End Sub
+#End Region
 End Class

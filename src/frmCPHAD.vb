@@ -183,7 +183,7 @@ Public Class frmCPHAD
         'Save main data record for CPHD.  Pass data back by Record Selected
         DoSave()
     End Sub
-    Private Sub DoSave()
+    Protected Overridable Sub DoSave()
         '----------------------------------------------------------------------
         'Check to see if we've already done a save
         If bFormSaved Then
@@ -379,7 +379,7 @@ Public Class frmCPHAD
 
     End Sub
 
-    Private Sub cmdPpa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPpa.Click
+    Protected Overridable Sub cmdPpa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPpa.Click
 
         '-------------------------------------------------------------------
         'Pull in all providers available
@@ -620,7 +620,7 @@ Public Class frmCPHAD
         End If
 
     End Sub
-    Private Sub cmdCmt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Protected Sub cmdCmt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         sAdditionalComments = ""
         Dim frmAdditionalComments As New frmAdditionalComments
         frmAdditionalComments.ShowDialog()

@@ -35,7 +35,7 @@ Partial Class frmMain
     Friend WithEvents sbrStatus As System.Windows.Forms.StatusBar
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
-        Dim resources As System.Resources.ComponentResourceManager = New System.Resources.ComponentResourceManager(GetType(frmMain))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain))
         Me.mnuMain = New System.Windows.Forms.ContextMenu
         Me.imlToolBar = New System.Windows.Forms.ImageList(Me.components)
         Me.gbMenu = New System.Windows.Forms.GroupBox

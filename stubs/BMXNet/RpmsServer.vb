@@ -164,6 +164,9 @@ Partial Friend Class RpmsServer
                 Case "BNI GET KEYS" : Return GetKeys()
                 Case "BNI GET SITE PARAMETERS" : Return GetSiteParameters()
                 Case "BNI GET ALL SITE PARAMETERS" : Return GetAllSiteParameters()
+                ' Enter Activity Record and Group Activity Entry (RpmsServer.Records.vb)
+                ' Site parameters, taxonomies and table listings (RpmsServer.Site.vb)
+                ' Reports, general retrieval and report status (RpmsServer.Reports.vb)
                 Case Else
                     Throw New Exception("Remote procedure '" & sName & "' doesn't exist on the server.")
             End Select

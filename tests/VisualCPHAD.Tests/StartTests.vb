@@ -17,6 +17,7 @@ Public Class StartTests
                                             oMenu.Add(oNode.Text & "(" & oNode.Nodes.Count & ")")
                                         Next
                                         oTables.AddRange(New String() {"Files", "GenRet", "SiteParameters", "SiteParametersAll"}.Where(Function(t) BniLib.dsDataSet.Tables(t).Rows.Count > 0))
+                                        IO.File.WriteAllText(BniLib.sDefaultDirectory & "left.txt", "")
                                     End Sub) _
             .Answer("Visual CPHAD", Sub(f) Driver.PressItem(f, "tsbExit")) _
             .Reply("Are You Sure You Want to Exit?", "No") _
@@ -24,6 +25,8 @@ Public Class StartTests
             .Run(Function() New frmMain)
         Assert.Equal(New String() {"CPHAD System", "Enter Activity Record(0)", "Group Activity Entry(0)", "CPHAD Reports(8)", "Table Listing(0)", "Edit Site Parameters(0)"}, oMenu.Take(6))
         Assert.Equal(4, oTables.Count)
+        Assert.False(IO.File.Exists(BniLib.sDefaultDirectory & "left.txt"))
+        Assert.False(BniLib.ml.Connected)
         Assert.Equal("1", BniLib.DUZ)
         Assert.Equal("101", BniLib.DUZ2)
     End Sub

@@ -32,7 +32,7 @@ Public Class clsRPMSUtil
         For Each FileName As String In My.Computer.FileSystem.GetFiles(BniLib.sDefaultDirectory)
             ' Files are deleted permanently rather than sent to the Recycle Bin. Subfolders are
             ' left alone.
-            My.Computer.FileSystem.DeleteFile(FileName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+            FileIO.FileSystem.DeleteFile(FileName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
         Next
 
     End Sub

@@ -49,6 +49,8 @@ End Class
 Friend Class ReportJob
     Public Ien As String
     Public Duz As String
+    Public Division As String
+    Public Params As String
     Public Title As String
     Public FileName As String
     Public Queued As String
@@ -176,6 +178,11 @@ Partial Friend Class RpmsServer
                 Case "BNI GET SITE USERS" : Return GetSiteUsers(sParams)
                 ' Site parameters, taxonomies and table listings (RpmsServer.Site.vb)
                 ' Reports, general retrieval and report status (RpmsServer.Reports.vb)
+                Case "BNI CPHAD REPORT" : Return QueueReport(sParams)
+                Case "BNI CHECK REPORT STATUS" : Return ReportStatus(sParams)
+                Case "BNI GET REPORT OUTPUT" : Return ReportOutput(sParams, False)
+                Case "BNI GET REPORT OUTPUT D" : Return ReportOutput(sParams, True)
+                Case "BNI DELETE REPORT" : Return DeleteReports(sParams)
                 Case Else
                     Throw New Exception("Remote procedure '" & sName & "' doesn't exist on the server.")
             End Select

@@ -153,12 +153,15 @@ Public Class ReportTests
     End Sub
 
     ''' <summary>
-    ''' Steps that open the general retrieval and refuse it without print items.
+    ''' Steps that sign on with the records, open the general retrieval, see it refused without
+    ''' print items, and choose the record selection items, up to the walk through their values.
     ''' </summary>
-    Private Shared Function GeneralRetrieval(ByVal d As Driver) As Driver
-        Return d.Menu("CPHAD General Retrieval") _
+    Private Shared Function GeneralRetrieval(ByVal ParamArray sSelect() As String) As Driver
+        Return Choose(WithRecords().Menu("CPHAD General Retrieval") _
             .Answer("CPHAD General Retrieval", Sub(f) Driver.Press(f, "cmdOK")) _
-            .Reply("You Must Select at least one Print Item")
+            .Reply("You Must Select at least one Print Item") _
+            .Answer("CPHAD General Retrieval", Sub(f) Driver.Press(f, "cmdSelect")), "Record Selection Items", sSelect) _
+            .Reply("I will now walk you through")
     End Function
 
     ''' <summary>
@@ -185,11 +188,8 @@ Public Class ReportTests
     <Fact>
     Public Sub GeneralRetrievalSelectsByConcernAndDateSortsByDateAndPrintsAtTheWidths()
         Dim oOutput As New List(Of String)
-        Dim oDriver As Driver = WithRecords()
-        GeneralRetrieval(oDriver).Answer("CPHAD General Retrieval", Sub(f) Driver.Press(f, "cmdSelect"))
-        Choose(oDriver, "Record Selection Items", "GENERAL HEALTH CONCERN", "DATE OF ACTIVITY") _
-            .Reply("I will now walk you through") _
-            .Answer("DATE OF ACTIVITY", Sub(f)
+        Dim oDriver As Driver = GeneralRetrieval("GENERAL HEALTH CONCERN", "DATE OF ACTIVITY")
+        oDriver.Answer("DATE OF ACTIVITY", Sub(f)
                                             Driver.Find(Of DateTimePicker)(f, "dtpBegin").Value = #10/20/2026#
                                             Driver.Find(Of DateTimePicker)(f, "dtpEnd").Value = #11/3/2026#
                                             Driver.Press(f, "cmdOK")
@@ -215,10 +215,7 @@ Public Class ReportTests
     <Fact>
     Public Sub GeneralRetrievalMeetsEveryCriterionTypeAndSortsNumbersAsNumbers()
         Dim oOutput As New List(Of String)
-        Dim oDriver As Driver = WithRecords()
-        GeneralRetrieval(oDriver).Answer("CPHAD General Retrieval", Sub(f) Driver.Press(f, "cmdSelect"))
-        Choose(oDriver, "Record Selection Items", "PERSON PERFORMING ACTIVITY", "SPECIFIC HEALTH TOPIC", "COMMUNITY", "NUMBER SERVED") _
-            .Reply("I will now walk you through")
+        Dim oDriver As Driver = GeneralRetrieval("PERSON PERFORMING ACTIVITY", "SPECIFIC HEALTH TOPIC", "COMMUNITY", "NUMBER SERVED")
         Choose(oDriver, "PERSON PERFORMING ACTIVITY", "CPHADNURSE,ANNA", "EDUCATOR,ELLA")
         Choose(oDriver, "SPECIFIC HEALTH TOPIC", "DIABETES", "CANCER")
         Choose(oDriver, "COMMUNITY", "GALLUP") _

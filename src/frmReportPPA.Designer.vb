@@ -80,8 +80,6 @@ Partial Class frmReportPPA
         '
         'frmReportPPA
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(308, 245)
         Me.Controls.Add(Me.gbPerson)
         Me.Name = "frmReportPPA"

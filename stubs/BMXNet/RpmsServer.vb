@@ -175,6 +175,11 @@ Partial Friend Class RpmsServer
                 Case "BNI GET SITE COMMUNITIES" : Return GetSiteCommunities(sParams)
                 Case "BNI GET SITE USERS" : Return GetSiteUsers(sParams)
                 ' Site parameters, taxonomies and table listings (RpmsServer.Site.vb)
+                Case "BNI GET TABLE LISTING" : Return GetTableListing(sParams)
+                Case "BNI GET COMMUNITY TAXONOMIES" : Return GetCommunityTaxonomies()
+                Case "BNI GET ALL COMM" : Return GetAllCommunities()
+                Case "BNI GET TAXONOMY" : Return GetTaxonomy(sParams)
+                Case "ATX SAVE TAXONOMY" : Return SaveTaxonomy(sParams)
                 ' Reports, general retrieval and report status (RpmsServer.Reports.vb)
                 Case Else
                     Throw New Exception("Remote procedure '" & sName & "' doesn't exist on the server.")

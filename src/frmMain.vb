@@ -32,6 +32,7 @@ Public Class frmMain
         Dim oNode As System.Windows.Forms.TreeNode = e.Node
         If oNode.Text = "Edit Site Parameters" Then
             Dim vCPHADSite As New frmSiteSelect()
+            BniLib.sSiteParameterPick = ""
             vCPHADSite.ShowDialog()
             ' An empty sSiteParameterPick after the dialog means no site was chosen, and the
             ' edit form is not opened.
@@ -262,6 +263,7 @@ Public Class frmMain
         Call oCol.Add("CPHAD Reports")
         Call oCol.Add("Table Listing")
         Call oCol.Add("Edit Site Parameters")
+        Call oCol.Add("Update Community Taxonomy")
 
         oCol = Nothing
     End Sub

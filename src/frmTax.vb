@@ -42,6 +42,8 @@ Public Class frmTax
         'Populate Items List View Box and Term Taxonomy Combo Box
         lvwTermAll.Items.Clear()
         lvwTermSel.Items.Clear()
+        lvwTermAll.Tag = ""
+        lvwTermSel.Tag = ""
         cbTaxonomy.Items.Clear()
         lvwTermAll.Columns.Add("Term", 400, HorizontalAlignment.Left)
         ' The IEN column is given zero width so it stays hidden but still exists as subitem 1 of

@@ -34,9 +34,9 @@ Public Class frmMain
             Dim vCPHADSite As New frmSiteSelect()
             BniLib.sSiteParameterPick = ""
             vCPHADSite.ShowDialog()
-            ' An empty sSiteParameterPick after the dialog means no site was chosen, and the
-            ' edit form is not opened.
-            If BniLib.sSiteParameterPick = "" Then
+            ' An empty sSiteParameterPick after the dialog, or "New" when Add Site added none,
+            ' means no site was chosen, and the edit form is not opened.
+            If BniLib.sSiteParameterPick = "" Or BniLib.sSiteParameterPick = "New" Then
                 MessageBox.Show("You must select a site", "Required", MessageBoxButtons.OK)
                 oNode.TreeView.SelectedNode = oNode.TreeView.Nodes.Item(0)
                 Exit Sub

@@ -118,7 +118,7 @@ Public Class SiteTests
     End Sub
 
     <Fact>
-    Public Sub APickedSiteShowsItsParametersAndALaterCloseWithoutAPickIsRefused()
+    Public Sub APickedSiteShowsItsParametersAndALaterCloseOrDeclinedAddIsRefused()
         Dim sShown As String = ""
         Dim oDriver As New Driver()
         oDriver.SignOn("NURSE1", "NURSE1PW").Menu("Edit Site Parameters") _
@@ -129,6 +129,15 @@ Public Class SiteTests
                                             End Sub) _
             .Menu("Edit Site Parameters") _
             .Answer("Select Site", Sub(f) f.Close()) _
+            .Reply("You must select a site") _
+            .Menu("Edit Site Parameters") _
+            .Answer("Select Site", Sub(f) Driver.PressItem(f, "tsbAdd")) _
+            .Answer("Locations", Sub(f)
+                                     Driver.Fill(f, "txtBeginSearch", "RIVER B")
+                                     Driver.Press(f, "cmdSearch")
+                                     Driver.Pick(f, "lvwTable", "RIVER BEND OUTREACH")
+                                 End Sub) _
+            .Reply("Do you wish to Add Site RIVER BEND OUTREACH ?", "No") _
             .Reply("You must select a site") _
             .ExitProgram() _
             .Run(Function() New frmMain)

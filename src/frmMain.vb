@@ -88,7 +88,7 @@ Public Class frmMain
             oNode.TreeView.SelectedNode = oNode.TreeView.Nodes.Item(0)
         ElseIf oNode.Text = "Update Community Taxonomy" Then
             Dim sMessageBox As String = MessageBox.Show("Loading the Community Table could take a minute, Continue?", "Continue?", MessageBoxButtons.YesNo)
-            If sMessageBox = DialogResult.No Then Exit Sub
+            If sMessageBox = DialogResult.No Then oNode.TreeView.SelectedNode = oNode.TreeView.Nodes.Item(0) : Exit Sub
             Dim vUpdateCommunityTaxonomy As New frmTax
             vUpdateCommunityTaxonomy.ShowDialog()
             oNode.TreeView.SelectedNode = oNode.TreeView.Nodes.Item(0)

@@ -7,7 +7,7 @@ Public Class frmSiteSelect
          DoPopUpSingleSelect("9999999.06", "Locations", "Locations", "Location Selected", , True, True, True, "SiteParameter", False)
       End If
 
-      If BniLib.sSelectedItemString <> "" Then
+      If BniLib.bSaved Then
          Dim iRet As DialogResult
          iRet = MessageBox.Show("Do you wish to Add Site " & GetPiece(BniLib.sSelectedItemString, BniLib.R, 2) & " ?", "Add Site?", MessageBoxButtons.YesNo)
          ' Answering No returns before anything is saved, and the pick stays "New".

@@ -350,7 +350,7 @@ Public Class frmTax
         Dim nItemCount As Integer
         nItemCount = lvwTermAll.Items.Count
         For Each lvitem In lvwTermAll.Items
-            lvwTermSel.Items.Add(lvitem.Text)
+            lvwTermSel.Items.Add(CType(lvitem.Clone(), ListViewItem))
         Next lvitem
         'as soon as the item is selected, make the Save button available
         cmdSave.Enabled = True

@@ -139,6 +139,10 @@ Public Class SiteTests
                                  End Sub) _
             .Reply("Do you wish to Add Site RIVER BEND OUTREACH ?", "No") _
             .Reply("You must select a site") _
+            .Menu("Edit Site Parameters") _
+            .Answer("Select Site", Sub(f) Driver.PressItem(f, "tsbAdd")) _
+            .Answer("Locations", Sub(f) f.Close()) _
+            .Reply("You must select a site") _
             .ExitProgram() _
             .Run(Function() New frmMain)
         Assert.Equal("CPHAD HEALTH CENTER|False|BNI SAN JUAN COMMUNITIES", sShown)
@@ -227,5 +231,22 @@ Public Class SiteTests
                                 End Sub).ExitProgram().Run(Function() New frmMain)
         Assert.Equal("False|False|False|False|False", sLock)
         Assert.Equal(New String() {"SAN JUAN|9", "TAOS|18"}, oMembers)
+    End Sub
+
+    <Fact>
+    Public Sub AddAllPutsEveryCommunityInTheTaxonomy()
+        Dim nMembers As Integer
+        Dim oDriver As New Driver()
+        OpenTaxonomies(oDriver.SignOn("NURSE1", "NURSE1PW"), Sub(f)
+                                                                 PickTaxonomy(f, "BNI SAN JUAN COMMUNITIES")
+                                                                 Driver.Press(f, "cmdAllDelete")
+                                                                 Driver.Press(f, "cmdAllAdd")
+                                                                 Driver.Press(f, "cmdSave")
+                                                             End Sub)
+        OpenTaxonomies(oDriver, Sub(f)
+                                    PickTaxonomy(f, "BNI SAN JUAN COMMUNITIES")
+                                    nMembers = Driver.Rows(f, "lvwTermSel").Count
+                                End Sub).ExitProgram().Run(Function() New frmMain)
+        Assert.Equal(20, nMembers)
     End Sub
 End Class

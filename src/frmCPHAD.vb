@@ -82,6 +82,16 @@ Public Class frmCPHAD
             Exit Sub
         End If
 
+        ' The record's own person and date replace the defaults; a day of 00 is a month-only date,
+        ' shown with the box unchecked.
+        If sPersonPerformingActivity <> "" Then
+            lvwPPa.Items(0).Text = GetPiece(sPersonPerformingActivity, R, 1)
+            lvwPPa.Items(0).SubItems(1).Text = GetPiece(sPersonPerformingActivity, R, 2)
+        End If
+        If sDateofActivity <> "" Then
+            dtpAct.Value = DateSerial(GetPiece(sDateofActivity, "/", 3), GetPiece(sDateofActivity, "/", 1), Math.Max(1, Val(GetPiece(sDateofActivity, "/", 2))))
+            dtpAct.Checked = GetPiece(sDateofActivity, "/", 2) <> "00"
+        End If
         txtTs.Text = sTotalTimeSpent
 
         'We can only handle on item in the list box at a time.

@@ -132,6 +132,8 @@ Public Class frmCPHADSelector
                         BniLib.sGroupServed = CStr(drw(Col))
                     ElseIf Col.ColumnName = "Activity Setting" Then
                         BniLib.sActivitySetting = CStr(drw(Col))
+                    ElseIf Col.ColumnName = "Community" Then
+                        BniLib.sCommunity = CStr(drw(Col))
                     ElseIf Col.ColumnName = "Travel Time in Minutes" Then
                         BniLib.sTravelTime = CStr(drw(Col))
                     ElseIf Col.ColumnName = "Number Served" Then
@@ -156,6 +158,7 @@ Public Class frmCPHADSelector
 
             objDisplayRecord.ShowDialog()
             BniLib.sCPHDRecordSelected = ""
+            DoRefresh()
         End If
 
     End Sub

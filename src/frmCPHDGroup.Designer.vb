@@ -41,9 +41,6 @@ Partial Class frmCPHDGroup
         '
         'frmCPHDGroup
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(650, 581)
         Me.Controls.Add(Me.cmdComments)
         Me.Name = "frmCPHDGroup"
         Me.Text = "Group Activity Entry"

@@ -9,6 +9,11 @@ Public Class frmCPHDGroup
         ' frmCPHAD's Load shows the signed-in person, whom no Group caller has picked.
         lvwPPa.Items.Clear()
         sGroupPersons = ""
+        ' frmCPHAD's layout is scaled to the screen's font once its designer has run, so the
+        ' persons' list (the free space right of its Select button) and Additional Comments (left
+        ' of Save) are placed from its controls.
+        lvwPPa.Bounds = Rectangle.FromLTRB(cmdPpa.Right + 6, dtpAct.Bottom + 2, cmdGHC.Right, cmdGHC.Top - 2)
+        cmdComments.Bounds = New Rectangle(cmdSave.Left - cmdSave.Width - 12, cmdSave.Top, cmdSave.Width, cmdSave.Height)
     End Sub
 
     ''' <summary>

@@ -15,6 +15,7 @@ Public Class frmSiteUserSelect
         Dim sGroupBoxText As String = "Locations"
         Dim sTitle As String = "Locations"
         Dim sIndText As String = "Location Selected"
+        sTablePass = "SiteParametersAll"
         DoPopUpSingleLvw("90512.01", sGroupBoxText, sTitle, sIndText, lvwSite, True, True, True, "SiteParametersAll")
     End Sub
 

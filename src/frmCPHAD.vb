@@ -623,7 +623,11 @@ Public Class frmCPHAD
                                     " to your Site Parameter file taxonomy?", "Add", _
                                     MessageBoxButtons.YesNo)
                     If CDbl(Result) = vbNo Then Exit Sub
+                    ' DoSaveCommunity leaves DataMode "Add" and bFormSaved True behind; the record
+                    ' itself is still to be saved, in its own mode.
+                    Dim sMode As String = DataMode
                     DoSaveCommunity(GetPiece(sSelectedItemString, R, 1), 90512.11101)
+                    DataMode = sMode : bFormSaved = False
                 End If
 
             End If

@@ -110,7 +110,7 @@ Public Class EntryTests
 
     <Fact>
     Public Sub AnAddedRecordIsListedAndAnEditLoadsEveryFieldAndSavesOverIt()
-        Dim oBefore, oAdded, oEdited, oLoaded As New List(Of String)
+        Dim oBefore, oAdded, oEdited, oLoaded, oAudit As New List(Of String)
         Dim oDriver As New Driver()
         oDriver.OpenRecords() _
             .Answer(Records, Sub(f)
@@ -142,6 +142,10 @@ Public Class EntryTests
                                Driver.Fill(f, "txtTs", "2.5")
                                Driver.Press(f, "cmdSave")
                            End Sub) _
+            .Answer(Records, Sub(f)
+                                 clsRPMSData.LoadADOTable("BMX ADO SS^CMI AUDIT^^AC~5~5~", BniLib.dsDataSet, "Audit")
+                                 oAudit.AddRange(BniLib.dsDataSet.Tables("Audit").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("USER"))))
+                             End Sub) _
             .ListAndExit(oEdited) _
             .Run(Function() New frmMain)
         Assert.Equal(3, oBefore.Count)
@@ -151,6 +155,7 @@ Public Class EntryTests
         Assert.Equal(oAdded.Where(Function(s) Not s.StartsWith("5|")), oEdited.Where(Function(s) Not s.StartsWith("5|")))
         Assert.Equal("5|" & MonthOnly() & "|CPHADNURSE,ANNA|2.5|INJURY PREVENTION|MOTOR VEHICLE SAFETY|OTHER ACTIVITY|COMMUNITY", RowOf(oEdited, "5"))
         Assert.Equal(4, oEdited.Count)
+        Assert.Equal({"CPHADNURSE,ANNA", "CPHADNURSE,ANNA"}, oAudit)
     End Sub
 
     <Fact>

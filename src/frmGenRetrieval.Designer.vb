@@ -52,8 +52,7 @@ Partial Class frmGenRetrieval
         'lvwSelect
         '
         Me.lvwSelect.Columns.Add("BMXIEN", 0, System.Windows.Forms.HorizontalAlignment.Left)
-        Me.lvwSelect.Columns.Add("Item", 150, System.Windows.Forms.HorizontalAlignment.Left)
-        Me.lvwSelect.Columns.Add("Values", 160, System.Windows.Forms.HorizontalAlignment.Left)
+        Me.lvwSelect.Columns.Add("Item", 300, System.Windows.Forms.HorizontalAlignment.Left)
         Me.lvwSelect.Location = New System.Drawing.Point(6, 19)
         Me.lvwSelect.Name = "lvwSelect"
         Me.lvwSelect.Size = New System.Drawing.Size(335, 92)

@@ -41,13 +41,8 @@ Public Class frmGenRetrieval
         lvwSelect.Items.Clear()
         For nx As Integer = 1 To 999
             If sRecSelect(nx) <> "" Then
-                Dim sValues As String = ""
-                For ny As Integer = 1 To 99
-                    If sSubSelect(sRecSelect(nx), ny) <> "" Then sValues &= sSubSelect(sRecSelect(nx), ny) & " "
-                Next
                 lvwSelect.Items.Add(sRecSelect(nx))
                 lvwSelect.Items(lvwSelect.Items.Count - 1).SubItems.Add(ItemName(sRecSelect(nx)))
-                lvwSelect.Items(lvwSelect.Items.Count - 1).SubItems.Add(sValues)
             End If
         Next
     End Sub

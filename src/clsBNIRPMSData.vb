@@ -14,6 +14,8 @@ Imports GalvoZa.BMXNet
 Public Class clsBNIRPMSData
 #Region "Check User's Rights to All Visit Records"
     Public Shared Sub CheckUserAllRecords(ByVal sUs As String, ByVal sLoc As String)
+        ' No right is kept from an earlier check: only a cell of 1 grants it.
+        bAllowedToSeeAllCPHDRecords = False
         Try
             'check whether the user may see all records at the location
             sRPC = "BNI CHECK USER ALL RECORDS^" & _
@@ -29,7 +31,7 @@ Public Class clsBNIRPMSData
             Dim dc As DataColumn
             dt = dsDataSet.Tables(sTablePass)
             ' Every cell overwrites the flag, so the last cell read decides it. A table with no
-            ' rows leaves the flag as it was.
+            ' rows leaves it False.
             For Each dr In dt.Rows
                 For Each dc In dt.Columns
                     If dr(dc) = 1 Then
@@ -41,7 +43,7 @@ Public Class clsBNIRPMSData
             Next 'row
         Catch ex As Exception         ' The connection failed.
 
-            ' On failure the flag keeps its previous value.
+            ' On failure the flag stays False.
             clsRPMSUtil.GenericError(ex, sRPC)
 
         End Try

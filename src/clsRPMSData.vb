@@ -71,8 +71,9 @@ Public Class clsRPMSData
             If sOverride = "" Then
                 'so if this is the case just reload the table and return
                 If bShowProgressBar = False Then
-                    ' The table exists and there is no override, so rows are loaded into it again.
-                    ' With a progress bar requested and no override, nothing is loaded.
+                    ' The table exists and there is no override, so its rows are replaced by the
+                    ' server's. With a progress bar requested and no override, nothing is loaded.
+                    currentTable.Clear()
                     LoadADOTable(sRPC, dsDataSet, sTablePass)
                     Exit Sub
                 End If
@@ -157,7 +158,7 @@ Public Class clsRPMSData
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Not Connected", MessageBoxButtons.OK)
-        Finally
+            ' Only a lost connection ends the program.
             Windows.Forms.Application.Exit()
         End Try
 

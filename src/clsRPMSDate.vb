@@ -282,8 +282,8 @@ Public Class clsRPMSDate
         BniLib.sVmin = clsRPMSFunction.GetPiece(t1, ":", 2, "")
 
         ' Hours from 12 to 23 become PM, and 13 to 23 are brought back to 1 to 11. An hour of "00"
-        ' stays as it is and becomes AM.
-        If BniLib.sVhour > 11 Then
+        ' stays as it is and becomes AM, as does a date with no time.
+        If Val(BniLib.sVhour) > 11 Then
             BniLib.sVampm = "PM"
             If BniLib.sVhour > 12 Then BniLib.sVhour = BniLib.sVhour - 12
         Else
@@ -352,16 +352,20 @@ Public Class clsRPMSDate
 
         sHr = clsRPMSFunction.GetPiece(sTimeStamp, ":", 1, "")
         sMin = clsRPMSFunction.GetPiece(sTimeStamp, ":", 2, "")
-        sSecs = clsRPMSFunction.GetPiece(sTimeStamp, ":", 3, "")
+        ' The seconds end at the space before an AM/PM marker.
+        sSecs = clsRPMSFunction.GetPiece(clsRPMSFunction.GetPiece(sTimeStamp, ":", 3, ""), " ", 1, "")
         ' The AM/PM marker is the second space-separated piece of a value such as "2:30:15 PM".
         sTemp = clsRPMSFunction.GetPiece(sTimeStamp, " ", 2, "")
 
 
-        If sTemp = "PM" Then
+        ' 12 PM is noon and 12 AM midnight, hour 00.
+        If sTemp = "PM" AndAlso sHr < 12 Then
             sHr = sHr + 12
+        ElseIf sTemp = "AM" AndAlso sHr = 12 Then
+            sHr = 0
         End If
 
-        VBtoIFMTime = sHr & sMin & sSecs
+        VBtoIFMTime = Format(Val(sHr), "00") & sMin & sSecs
 
 
     End Function

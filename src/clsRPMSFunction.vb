@@ -41,22 +41,22 @@ Public Class clsRPMSFunction
             Return True
         End If
 
-        ' The piece is compared numerically, so "50" equals 50. A non-numeric piece makes the
-        ' comparison throw.
+        ' Only a numeric zero piece is compared as a number, so "0" and "00" pass. The others are
+        ' compared as text, so "05" (five hundredths) and a piece that is no number fail.
         Dim sInc As String = GetPiece(sTs, ".", 2)
-        If sInc = 0 Then
+        If IsNumeric(sInc) AndAlso sInc = 0 Then
             Return True
         End If
-        If sInc = 25 Then
+        If sInc = "25" Then
             Return True
         End If
-        If sInc = 5 Then
+        If sInc = "5" Then
             Return True
         End If
-        If sInc = 50 Then
+        If sInc = "50" Then
             Return True
         End If
-        If sInc = 75 Then
+        If sInc = "75" Then
             Return True
         End If
         Return False
@@ -84,8 +84,9 @@ Public Class clsRPMSFunction
         For Each row In dtTable.Rows
             For Each col In dtTable.Columns
                 If col.ColumnName = "Error" Then
-                    ' The comparison is numeric, so "0" and "0.0" both count as success.
-                    If row.Item(col).ToString = 0 Then
+                    ' The comparison is numeric, so "0" and "0.0" both count as an error, and so
+                    ' does a message that is not a number.
+                    If Not IsNumeric(row.Item(col).ToString) OrElse row.Item(col).ToString = 0 Then
                         Return True
                     Else
                         sReturnStringValue = row.Item(col)

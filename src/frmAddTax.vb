@@ -13,7 +13,8 @@ Public Class frmAddTax
             Exit Sub
         End If
         Call DoAddTax()
-        Me.Close()
+        ' DoAddTax closes the form once the taxonomy is added; after an error it stays open.
+        If Not BniLib.bError Then Me.Close()
     End Sub
     Private Sub DoAddTax()
         Try
@@ -61,6 +62,7 @@ Public Class frmAddTax
             End If
         Catch ex As Exception
             clsRPMSUtil.GenericError(ex, BniLib.sRPC)
+            BniLib.bError = True
         End Try
     End Sub
 End Class

@@ -10,7 +10,7 @@ Public Class frmAdditionalComments
         If sbrStatus.Panels(1).Text = "Not Saved" Then
 
             Dim sProc As String = CStr(MessageBox.Show("There is Unsaved Data on the Form, Do You Still Wish to Close?", "Unsaved", MessageBoxButtons.YesNo))
-            If sProc = 7 Then DialogResult = DialogResult.None
+            If sProc = 7 Then e.Cancel = True
         End If
     End Sub
     Private Sub frmAdditionalComments_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -26,6 +26,7 @@ Public Class frmAdditionalComments
         'get items from BNI
         LoadEncounterComments(sBNIStr)
         txtComments.SelectedText = ""
+        bLoad = False
     End Sub
     Private Sub LoadEncounterComments(ByVal sBNIStr As String)
 
@@ -80,10 +81,9 @@ Public Class frmAdditionalComments
 
     Private Sub txtComments_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtComments.TextChanged
         If bLoad = True Then
-            ' The first change after Load comes from filling in stored comments, not from the
-            ' user.
-            bLoad = False 'the first time this is changed we do not want it to change the status, need to avoid a popup
-            Exit Sub
+            ' Changes while Load fills in the stored comments, a line at a time, come not from the
+            ' user; Load clears bLoad when it is done.
+            Exit Sub 'while loading we do not want it to change the status, need to avoid a popup
         End If
         sbrStatus.Panels(1).Text = "Not Saved"
         cmdSave.Enabled = True

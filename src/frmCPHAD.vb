@@ -346,15 +346,15 @@ Public Class frmCPHAD
             '------------------------------------------------------------------
             'Audit entry
             sUpdateString = ""
-            ' The audit entry is written whether or not the main save reported an error. "+2,"
-            ' adds a new subentry under the record in file 90510.0115.
+            ' The audit entry is written only when the main save succeeded. "+2," adds a new
+            ' subentry under the record in file 90510.0115.
             If sCPHDRecordSelected <> "" Then
                 sIens = sCPHDRecordSelected & C
             End If
-            sUpdateString = BuildUpdateString(sUpdateString, 90510.0115, ".01", VBDateConvertertoIFM(GetPiece(CStr(Now), " ", 1, "")) & "." & VBtoIFMTime(GetPiece(CStr(Now), " ", 2, "")), "", "+2," & sIens)
+            sUpdateString = BuildUpdateString(sUpdateString, 90510.0115, ".01", VBDateConvertertoIFM(GetPiece(CStr(Now), " ", 1, "")) & "." & VBtoIFMTime(Mid(CStr(Now), InStr(CStr(Now), " ") + 1)), "", "+2," & sIens)
             sUpdateString = BuildUpdateString(sUpdateString, 90510.0115, ".02", DUZ, "", "+2," & sIens)
             sFileNumber = 90510.0115
-            UpdateFileMan("A", sFileNumber, sCPHDRecordSelected, sEditIens, sIens, sUpdateString)
+            If Not bError Then UpdateFileMan("A", sFileNumber, sCPHDRecordSelected, sEditIens, sIens, sUpdateString)
 
             '------------------------------------------------------------------
             'Additional Comments
@@ -522,6 +522,9 @@ Public Class frmCPHAD
         '-------------------------------------------------------------------------
         'Enter New Community
         Dim bDataReturned As Boolean = False
+        ' The button is on because the activity setting asks for a community; the popup's pick
+        ' replaces bOtherEnabled with the community's own flag.
+        Dim bSettingOther As Boolean = cmdCom.Enabled
         Try
             sRPC = "BNI GET SITE COMMUNITIES^" & sCPHDSiteIEN
             sOption = "Generic"
@@ -541,7 +544,7 @@ Public Class frmCPHAD
         ' If the site has no communities, the fallback popup lists the full table without
         ' preloading. The user is then offered the choice of adding the pick to the site taxonomy.
         If bDataReturned Then
-            If bOtherEnabled Then
+            If bSettingOther Then
                 cmdCom.Enabled = True
             Else
                 cmdCom.Enabled = False
@@ -549,7 +552,7 @@ Public Class frmCPHAD
         Else
             bNewCommunity = True
             DoPopUpSingleLvw(9999999.05, "Communities", "Communities", "Communities Selected", Me.lvwCom, True, True, False, , False, , , False, False, )
-            If bOtherEnabled Then
+            If bSettingOther Then
                 cmdCom.Enabled = True
             Else
                 cmdCom.Enabled = False

@@ -81,7 +81,7 @@ Public Class frmCPHADSelector
                 Drow = Drow + 1
             Next
         Catch ex As Exception
-
+            clsRPMSUtil.GenericError(ex, BniLib.sRPC)
         End Try
     End Sub
 

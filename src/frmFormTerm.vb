@@ -8,6 +8,8 @@ Public Class frmFormTerm
     Dim dsTerm As New DataSet("TermDataSet")
     Public nPovCount As Integer = 0
     Dim nItemOn As Integer = 0
+    ' The entries taken off the selected list since the last save, each followed by R.
+    Dim sRemoved As String = ""
 
     Public Sub New()
         MyBase.New()
@@ -24,6 +26,8 @@ Public Class frmFormTerm
         ' an existing selection.
         DisableButtons()
         LoadTerms(BniLib.sFormTerm)
+        ' Nothing is unsaved until the user changes the selected list.
+        sbrStatus.Panels(1).Text = ""
         Cursor.Current = BniLib.CursorDefault
     End Sub
 
@@ -189,6 +193,7 @@ Public Class frmFormTerm
             clsRPMSData.CheckTable(BniLib.sTablePass, BniLib.sOption, 2, False)
         Catch exc As Exception
             clsRPMSUtil.GenericError(exc, BniLib.sRPC)
+            Exit Sub
         End Try
 
         Dim drUsers As DataRow
@@ -271,6 +276,7 @@ Public Class frmFormTerm
                 For Each slistviewitem In lvwTermSel.Items
                     BniLib.sGroupPersons += slistviewitem.Text & BniLib.R
                 Next
+                sbrStatus.Panels(1).Text = "Saved"
                 Me.Close()
             End If
         Else
@@ -289,8 +295,18 @@ Public Class frmFormTerm
                 sFl = CStr(90512.11101)
             End If
 
-            ' Each selected item is sent as its own update, and DoSave only ever adds. Removing an
-            ' item from the list before saving sends nothing for it.
+            ' Each selected item is sent as its own update; DoSave finds it under the site or adds
+            ' it. An entry taken off the list is found the same way and then deleted, its .01 set
+            ' to "@".
+            Dim sSite As String = clsRPMSFunction.GetPiece(BniLib.sSitePicked, BniLib.R, 1, "")
+            BniLib.bFormSaved = False
+            For Each sStr In Split(sRemoved, BniLib.R)
+                If sStr <> "" AndAlso Not Listed(sStr) Then
+                    DoSave(sStr, sFl)
+                    If Not BniLib.bError Then clsRPMSData.UpdateFileMan("E", sFl, sSite, sSite, BniLib.sReturnStringValue & BniLib.C & sSite & BniLib.C, clsRPMSFunction.BuildUpdateString("", sFl, ".01", "@"))
+                End If
+            Next
+            sRemoved = ""
             If lvwTermSel.Items.Count > 0 Then
                 Dim tlistviewitem As ListViewItem
                 For Each tlistviewitem In lvwTermSel.Items
@@ -319,6 +335,16 @@ Public Class frmFormTerm
         End If
 
     End Sub
+    ''' <summary>
+    ''' True when the selected list holds the entry sIen.
+    ''' </summary>
+    Private Function Listed(ByVal sIen As String) As Boolean
+        For Each slvw As ListViewItem In lvwTermSel.Items
+            If slvw.Text = sIen Then Return True
+        Next
+        Return False
+    End Function
+
     Private Sub DoSave(ByVal sStr As String, ByVal sFl As String)
         Dim DR As String
         Dim sData As String
@@ -362,6 +388,7 @@ Public Class frmFormTerm
         End If
         lvwTermSel.Items.Add(txtTerm.Text)
         cmdSave.Enabled = True
+        sbrStatus.Panels(1).Text = "Not Saved"
     End Sub
 
     Private Sub cmdSingleAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSingleAdd.Click
@@ -403,6 +430,7 @@ Public Class frmFormTerm
                 End If
             Next slvw
             cmdSave.Enabled = True
+            sbrStatus.Panels(1).Text = "Not Saved"
         Catch exc As Exception
             MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK)
         End Try
@@ -420,6 +448,7 @@ Public Class frmFormTerm
             lvwTermSel.Items.Add(slistitem.Text)
         Next slistitem
         cmdSave.Enabled = True
+        sbrStatus.Panels(1).Text = "Not Saved"
     End Sub
 
     Private Sub cmdSingleDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSingleDelete.Click
@@ -429,10 +458,12 @@ Public Class frmFormTerm
         nItems = lvwTermSel.Items.Count
         For Each slistitem In lvwTermSel.Items
             If slistitem.Selected = True Then
+                sRemoved &= slistitem.Text & BniLib.R
                 slistitem.Remove()
             End If
         Next slistitem
         cmdSave.Enabled = True
+        sbrStatus.Panels(1).Text = "Not Saved"
         ' An empty selected list cannot be saved from here.
         If lvwTermSel.Items.Count = 0 Then
             cmdSave.Enabled = False
@@ -440,20 +471,26 @@ Public Class frmFormTerm
     End Sub
 
     Private Sub cmdAllDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAllDelete.Click
+        For Each slistitem As ListViewItem In lvwTermSel.Items
+            sRemoved &= slistitem.Text & BniLib.R
+        Next
         lvwTermSel.Items.Clear()
         cmdSave.Enabled = True
+        sbrStatus.Panels(1).Text = "Not Saved"
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         Dim sMsg As String
 
-        If sbrStatus.Panels(0).Text = "Not Saved" Then
+        If sbrStatus.Panels(1).Text = "Not Saved" Then
             sMsg = (MsgBox("There is Unsaved Data on the Form, Do You Still Wish to Close the Form?", MsgBoxStyle.YesNo))
             ' 7 is the No answer from MsgBox, which is compared here after conversion to a string.
             If sMsg = 7 Then
                 Me.DialogResult = DialogResult.None
                 Exit Sub
             End If
+            ' Answered: the close below asks no more.
+            sbrStatus.Panels(1).Text = ""
         End If
         Me.Close()
     End Sub
@@ -461,10 +498,10 @@ Public Class frmFormTerm
     Private Sub frmFormTerm_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
         'This code is Necessary for Double Clicks that Close Forms
         Dim sMsg As String
-        If sbrStatus.Panels(0).Text = "Not Saved" Then
+        If sbrStatus.Panels(1).Text = "Not Saved" Then
             sMsg = (MsgBox("There is Unsaved Data on the Form, Do You Still Wish to Close the Form?", MsgBoxStyle.YesNo))
             If sMsg = 7 Then
-                Me.DialogResult = DialogResult.None
+                e.Cancel = True
                 Exit Sub
             End If
         End If

@@ -5,8 +5,9 @@ Public Class frmGenPrintCol
     Private Sub LoadTextBoxes()
         txtPrintItem.Text = sPrintItemOn
         txtScw.Text = sPrintItemSCw
-        ' The column width starts at the suggested width, so pressing OK without an edit keeps it.
-        txtCw.Text = sPrintItemSCw
+        ' The column width starts at the column's current width, which the caller sets (for a new
+        ' column, the suggested width), so pressing OK without an edit keeps it.
+        txtCw.Text = sPrintItemCw
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click

@@ -1,6 +1,8 @@
 Public Class frmGenRetItemsSingle
     Private bSearchButtonUsed As Boolean = False
-    Private nItemOn As Integer
+    Private nItemOn As Integer = -1
+    ' The cross reference of the last search, which More pages on.
+    Private sCrossReference As String = "B"
 
     Private Sub frmPopUpTableSingle_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Cleared so the caller sees False unless a row is actually picked.
@@ -95,9 +97,8 @@ Public Class frmGenRetItemsSingle
             Dim iRecordCtr As Integer = 0
             For Each oRow In oTable.Rows
                 For Each oCol In oTable.Columns
-                    ' A DBNull cell cannot convert to String. The Catch then shows the error, and
-                    ' rows already added stay in the list.
-                    oArr(iRowCtr) = oRow(oCol) '     ''Adding Datarow items into Array -- with index (iRowCtr)
+                    ' A DBNull cell becomes an empty string.
+                    oArr(iRowCtr) = oRow(oCol).ToString '     ''Adding Datarow items into Array -- with index (iRowCtr)
                     iRowCtr = iRowCtr + 1        ''Increment iRowCtr while adding array items.
                 Next
                 ' Items was cleared above, so iRecordCtr always equals the index of the item just
@@ -133,8 +134,8 @@ Public Class frmGenRetItemsSingle
         Dim sSearchMatch As String = Me.txtBeginSearch.Text
         csv = Len(Me.txtBeginSearch.Text)
         st = 0
-        ' Find Next resumes one row past the last hit. Zero means start from the top.
-        If nItemOn > 0 Then
+        ' Find Next resumes one row past the last hit. -1 means start from the top.
+        If nItemOn >= 0 Then
             st = nItemOn + 1
             If lvwTable.Items(nItemOn).Selected Then
                 lvwTable.Items(nItemOn).Selected = False
@@ -152,8 +153,10 @@ Public Class frmGenRetItemsSingle
                 End If
 
             Next idx
-            ' A completed loop leaves idx equal to cnt, so reaching here means no row matched.
+            ' A completed loop leaves idx equal to cnt, so reaching here means no row matched. The
+            ' next search starts from the top again.
             If idx >= cnt Then
+                nItemOn = -1
                 MessageBox.Show("No match for search string", "None", MessageBoxButtons.OK)
                 Exit Sub
             End If
@@ -171,7 +174,7 @@ Public Class frmGenRetItemsSingle
         End If
 
         If Me.txtBeginSearch.Text = "" Then
-            Dim ans As Integer = MessageBox.Show("Do you wish to load the entire table, it could take a few moments?", "Are You Sure?", MessageBoxButtons.OK)
+            Dim ans As Integer = MessageBox.Show("Do you wish to load the entire table, it could take a few moments?", "Are You Sure?", MessageBoxButtons.YesNo)
             If ans = 7 Then
                 Exit Sub
             End If
@@ -179,14 +182,14 @@ Public Class frmGenRetItemsSingle
         End If
         Dim sBseed As String = Me.txtBeginSearch.Text
         Dim sEseed As String = Me.txtEndSearch.Text
-        If sEseed = "" Then
+        If sEseed = "" And sBseed <> "" Then
             ' An empty End defaults to Begin plus "Z" to bound the range. Example: "ASP" searches
-            ' "ASP" through "ASPZ".
+            ' "ASP" through "ASPZ". An empty Begin, confirmed above, loads the entire table.
             sEseed = sBseed & "Z"
         End If
         ' This check runs after the prompt above, so every search sent to the server has a Begin
-        ' of at least 3 characters.
-        If Len(sBseed) < 3 Then
+        ' of at least 3 characters, or none for the entire table.
+        If Len(sBseed) < 3 And sBseed <> "" Then
             MessageBox.Show("Search must be at least 3 characters", "Required", MessageBoxButtons.OK)
             Exit Sub
         End If
@@ -205,6 +208,7 @@ Public Class frmGenRetItemsSingle
             If BniLib.sLookupCrossReference = "" Then
                 BniLib.sLookupCrossReference = "B"
             End If
+            sCrossReference = BniLib.sLookupCrossReference
             Try
                 BniLib.sBMXADOSSCall = ""
 
@@ -247,7 +251,7 @@ Public Class frmGenRetItemsSingle
                     Dim iRecordCtr As Integer = 0
                     For Each oRow As DataRow In dT.Rows
                         For Each oCol As DataColumn In dT.Columns
-                            oArr(iRowCtr) = oRow(oCol) '     ''Adding Datarow items into Array -- with index (iRowCtr)
+                            oArr(iRowCtr) = oRow(oCol).ToString '     ''Adding Datarow items into Array -- with index (iRowCtr)
                             iRowCtr = iRowCtr + 1        ''Increment iRowCtr while adding array items.
                         Next
                         .Items.Add(oArr(0))    ''Adding the DataTable item ( whole row) into ListView
@@ -272,6 +276,8 @@ Public Class frmGenRetItemsSingle
     ''' continue from the old seed. Clearing the box leaves the buttons as they are.
     ''' </summary>
     Private Sub txtBeginSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBeginSearch.TextChanged
+        ' A new search text is searched for from the top.
+        nItemOn = -1
         If Me.txtBeginSearch.Text <> "" Then
             txtEndSearch.Text = ""
             Me.cmdSearch.Enabled = True
@@ -282,11 +288,11 @@ Public Class frmGenRetItemsSingle
     Private Sub cmdMore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdMore.Click
         Dim sBseed As String = Me.txtBeginSearch.Text
         Dim sEseed As String = Me.txtEndSearch.Text
-        If Len(sBseed) < 3 Then
+        If Len(sBseed) < 3 And sBseed <> "" Then
             MessageBox.Show("Search must be at least 3 characters", "Required", MessageBoxButtons.OK)
             Exit Sub
         End If
-        If sEseed = "" Then
+        If sEseed = "" And sBseed <> "" Then
             sEseed = Me.txtBeginSearch.Text & "Z"
         End If
         If Len(sEseed) < Len(sBseed) Then
@@ -294,12 +300,13 @@ Public Class frmGenRetItemsSingle
             Exit Sub
         End If
         Dim sMax As String = Me.cbRecords.Text
+        If sMax = "Unlimited" Then sMax = CStr(99999999)
         Try
             BniLib.sBMXADOSSCall = ""
 
-            ' The saved fmSeed is passed back so the server resumes after the last page. Each page
-            ' replaces the list, so earlier rows are not kept.
-            BniLib.sBMXADOSSCall = clsRPMSFunction.MakeBMXADOSS(BniLib.sRead, BniLib.sTableNameFind, BniLib.sMoreData, "B", sBseed, sEseed, sMax, "", "", "", "", "")
+            ' The saved fmSeed is passed back so the server resumes after the last page, on the
+            ' search's cross reference. Each page replaces the list, so earlier rows are not kept.
+            BniLib.sBMXADOSSCall = clsRPMSFunction.MakeBMXADOSS(BniLib.sRead, BniLib.sTableNameFind, BniLib.sMoreData, sCrossReference, sBseed, sEseed, sMax, "", "", "", "", "")
 
             BniLib.mAdo = New GalvoZa.BMXNet.BMXNetConnection(BniLib.ml.bmxNetLib)
             Dim oda As New GalvoZa.BMXNet.BMXNetDataAdapter
@@ -316,6 +323,7 @@ Public Class frmGenRetItemsSingle
                 Me.cmdMore.Enabled = True
             Else
                 Me.cmdSearch.Enabled = True
+                Me.cmdMore.Enabled = False
             End If
             With Me.lvwTable
                 .Columns.Clear()
@@ -335,7 +343,7 @@ Public Class frmGenRetItemsSingle
                 Dim iRecordCtr As Integer = 0
                 For Each oRow As DataRow In dT.Rows
                     For Each oCol As DataColumn In dT.Columns
-                        oArr(iRowCtr) = oRow(oCol) '     ''Adding Datarow items into Array -- with index (iRowCtr)
+                        oArr(iRowCtr) = oRow(oCol).ToString '     ''Adding Datarow items into Array -- with index (iRowCtr)
                         iRowCtr = iRowCtr + 1        ''Increment iRowCtr while adding array items.
                     Next
                     .Items.Add(oArr(0))    ''Adding the DataTable item ( whole row) into ListView

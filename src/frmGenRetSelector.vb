@@ -147,9 +147,8 @@ Partial Public Class frmGenRetSelector
             Dim ColNum As Integer = 0, RowNum As Integer = 0
             For Each row As DataRow In Tbl.Rows      'Insert Row Data
                 For Each col As DataColumn In Tbl.Columns
-                    ' A DBNull cell cannot be assigned to a String. It ends the load at that
-                    ' row through the Catch below, and rows already added stay in the list.
-                    StringArray(ColNum) = row(col)
+                    ' A DBNull cell becomes an empty string.
+                    StringArray(ColNum) = row(col).ToString
                     ColNum += 1
                 Next
                 ListView.Items.Add(StringArray(0))
@@ -286,7 +285,12 @@ Partial Public Class frmGenRetSelector
         Dim intR As Integer, siS As Integer, intC As Integer, intIC As Integer = lvwTable.Items.Count, intCC As Integer = Me.lvwTable.Columns.Count
         Try
             For Each item As ListViewItem In lvwTable.Items
-
+                ' A row already selected is skipped, as > and a drop skip it.
+                Dim Duplicate As Boolean = False
+                For Each itemTest As ListViewItem In lvwSelected.Items
+                    If itemTest.Text = item.Text Then Duplicate = True
+                Next
+                If Duplicate Then Continue For
                 Me.lvwSelected.Items.Add(item.Text)
                 siS = Me.lvwSelected.Items.Count
                 For intC = 1 To intCC - 1
@@ -379,6 +383,12 @@ Partial Public Class frmGenRetSelector
                     sSelectedItemString = Item.Text & R & sSelectedItemString         'Pointer Value
                 End If
             Next
+            ' The save replaces the earlier list of its type, so slots past this count are cleared.
+            For intR = intR + 1 To 999
+                If sGenRetItemType = "S" Then sRecSelect(intR) = Nothing
+                If sGenRetItemType = "R" Then sSortSelect(intR) = Nothing
+                If sGenRetItemType = "P" Then sPrintSelect(intR) = Nothing
+            Next
         End With
 
         ' cmdClose_Click treats this exact status text as the sign that the form was saved, so
@@ -408,7 +418,7 @@ Partial Public Class frmGenRetSelector
                 If sRecSelect(intR) = "" Then
                 Else
                     nR = GetRow(sRecSelect(intR), "GeneralRetrievalItemsRecordSelect", "BMXIEN")
-                    If nR.ToString = "" Then
+                    If nR < 0 Then
                         Exit Sub                    'No Info for this Record? Exit
                     Else
                         ' The TYPE column decides the follow-up. Q and R open a lookup list, D

@@ -143,8 +143,8 @@ Partial Public Class frmPopUpTable
             nJ = 0
             For Each iRw In iTable.Rows
                 For Each iCol In iTable.Columns
-                    ' Load pieces into array
-                    sAryItm(nI) = iRw(iCol)
+                    ' Load pieces into array; a DBNull cell becomes an empty string
+                    sAryItm(nI) = iRw(iCol).ToString
                     nI += 1
                 Next
                 ' Add the id to the listview
@@ -321,6 +321,12 @@ Partial Public Class frmPopUpTable
             nCol = lvwTable.Columns.Count
             With lvwTable
                 For Each oLvItem In .Items
+                    ' A row already selected is skipped, as > and a drop skip it.
+                    Dim bFound As Boolean = False
+                    For Each oLvItemSel As ListViewItem In lvwSelected.Items
+                        If oLvItemSel.Text = oLvItem.Text Then bFound = True
+                    Next
+                    If bFound Then Continue For
                     With lvwSelected
                         Call .Items.Add(oLvItem.Text)
                         nIdx = .Items.Count
@@ -402,19 +408,20 @@ Partial Public Class frmPopUpTable
             Exit Sub
         End If
         If txtBeginSearch.Text = "" Then
-            bLoad = MessageBox.Show("Do you wish to load the entire table, it could take a few moments?", "Are You Sure?", MessageBoxButtons.OK)
+            bLoad = MessageBox.Show("Do you wish to load the entire table, it could take a few moments?", "Are You Sure?", MessageBoxButtons.YesNo)
         End If
         If bLoad = vbNo Then
             Exit Sub
         End If
         sFrom = txtBeginSearch.Text
         sTo = txtEndSearch.Text
-        If sTo = "" Then
+        If sTo = "" And sFrom <> "" Then
             ' With no end string, the range runs from the begin string to the same text plus "Z".
-            ' For example, "ASP" searches "ASP" to "ASPZ".
+            ' For example, "ASP" searches "ASP" to "ASPZ". No begin string, confirmed above, loads
+            ' the entire table.
             sTo = sFrom & "Z"
         End If
-        If Len(sFrom) < 3 Then
+        If Len(sFrom) < 3 And sFrom <> "" Then
             MessageBox.Show("Search must be at least 3 characters", "Required", MessageBoxButtons.OK)
             Exit Sub
         End If
@@ -503,8 +510,8 @@ Partial Public Class frmPopUpTable
                 nJ = 0
                 For Each iRw In iTable.Rows
                     For Each iCol In iTable.Columns
-                        ' Load pieces into array
-                        sAryItm(nI) = iRw(iCol)
+                        ' Load pieces into array; a DBNull cell becomes an empty string
+                        sAryItm(nI) = iRw(iCol).ToString
                         nI += 1
                     Next
                     ' Add the id to the listview
@@ -537,11 +544,11 @@ Partial Public Class frmPopUpTable
         Dim sFrom, sTo, sMax As String
         sFrom = txtBeginSearch.Text
         sTo = txtEndSearch.Text
-        If Len(sFrom) < 3 Then
+        If Len(sFrom) < 3 And sFrom <> "" Then
             MessageBox.Show("Search must be at least 3 characters", "Required", MessageBoxButtons.OK)
             Exit Sub
         End If
-        If sTo = "" Then
+        If sTo = "" And sFrom <> "" Then
             sTo = txtBeginSearch.Text & "Z"
         End If
         If Len(sTo) < Len(sFrom) Then
@@ -549,6 +556,7 @@ Partial Public Class frmPopUpTable
             Exit Sub
         End If
         sMax = cbRecords.Text
+        If sMax = "Unlimited" Then sMax = 99999999
 
         Try
             Dim cmd As BMXNetCommand
@@ -580,6 +588,7 @@ Partial Public Class frmPopUpTable
             ' A seed of 0 ends paging and turns Search back on for a new query.
             If sMoreData = 0 Then
                 cmdSearch.Enabled = True
+                cmdMore.Enabled = False
             Else
                 cmdMore.Enabled = True
             End If
@@ -604,8 +613,8 @@ Partial Public Class frmPopUpTable
                 nJ = 0
                 For Each iRw In iTable.Rows
                     For Each iCol In iTable.Columns
-                        ' Load pieces into array
-                        sAryItm(nI) = iRw(iCol)
+                        ' Load pieces into array; a DBNull cell becomes an empty string
+                        sAryItm(nI) = iRw(iCol).ToString
                         nI += 1
                     Next
                     ' Add the id to the listview

@@ -1,6 +1,8 @@
 Public Class frmPopUpTableSingle
     Private bSearchButtonUsed As Boolean = False
-    Private nItemOn As Integer
+    Private nItemOn As Integer = -1
+    ' The cross reference of the last search, which More pages on.
+    Private sCrossReference As String = "B"
 
     ''' <summary>
     ''' bSaved starts False on every load, so a caller can tell the window was closed without
@@ -92,7 +94,7 @@ Public Class frmPopUpTableSingle
             Dim j As Integer
             For Each row As DataRow In t.Rows
                 For Each col As DataColumn In t.Columns
-                    sOutArray(i) = row(col)
+                    sOutArray(i) = row(col).ToString
                     i += 1
                 Next
 
@@ -135,8 +137,8 @@ Public Class frmPopUpTableSingle
         Dim nStartNext As Integer = 0
 
         ' Find Next resumes one row after the last match, which was deselected so a new match can
-        ' be shown.
-        If nItemOn > 0 Then
+        ' be shown. -1 means start from the top.
+        If nItemOn >= 0 Then
             nStartNext = (nItemOn + 1)
             If lvwTable.Items(nItemOn).Selected Then
                 lvwTable.Items(nItemOn).Selected = False
@@ -155,8 +157,9 @@ Public Class frmPopUpTableSingle
                 End If
             Next
             ' A For loop that runs to the end leaves INext one past the last index, which equals
-            ' the item count.
+            ' the item count. The next search starts from the top again.
             If INext = nTotalItemCount Then
+                nItemOn = -1
                 MessageBox.Show("No match for search string", "None", MessageBoxButtons.OK)
                 Exit Sub
             End If
@@ -175,7 +178,7 @@ Public Class frmPopUpTableSingle
         End If
 
         If txtBeginSearch.Text = "" Then
-            nBlank = MessageBox.Show("Do you wish to load the entire table, it could take a few moments?", "Are You Sure?", MessageBoxButtons.OK)
+            nBlank = MessageBox.Show("Do you wish to load the entire table, it could take a few moments?", "Are You Sure?", MessageBoxButtons.YesNo)
         End If
 
         If nBlank = System.Windows.Forms.DialogResult.No Then Exit Sub
@@ -183,13 +186,13 @@ Public Class frmPopUpTableSingle
         Dim sBegin As String = txtBeginSearch.Text
         Dim sEnd As String = txtEndSearch.Text
 
-        If sEnd = "" Then
+        If sEnd = "" And sBegin <> "" Then
             ' An empty end string becomes the begin string plus "Z", e.g. "ABC" gives the range
-            ' "ABC" to "ABCZ".
+            ' "ABC" to "ABCZ". An empty begin string, confirmed above, loads the entire table.
             sEnd = sBegin & "Z"
         End If
 
-        If Len(sBegin) < 3 Then
+        If Len(sBegin) < 3 And sBegin <> "" Then
             MessageBox.Show("Search must be at least 3 characters", "Required", MessageBoxButtons.OK)
             Exit Sub
         End If
@@ -211,6 +214,7 @@ Public Class frmPopUpTableSingle
         If sLookupCrossReference = "" Then
             sLookupCrossReference = "B"
         End If
+        sCrossReference = sLookupCrossReference
 
         Try
             sBMXADOSSCall = ""
@@ -259,7 +263,7 @@ Public Class frmPopUpTableSingle
                 Dim j As Integer
                 For Each row As DataRow In dt.Rows
                     For Each col As DataColumn In dt.Columns
-                        sOutArray(i) = row(col)
+                        sOutArray(i) = row(col).ToString
                         i += 1
                     Next
 
@@ -283,6 +287,8 @@ Public Class frmPopUpTableSingle
     End Sub
 
     Private Sub txtBeginSearch_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtBeginSearch.TextChanged
+        ' A new search text is searched for from the top.
+        nItemOn = -1
         If txtBeginSearch.Text <> "" Then
             ' A new begin string starts a new range, so the old end string and the paging seed no
             ' longer apply.
@@ -296,12 +302,12 @@ Public Class frmPopUpTableSingle
         Dim sBegin As String = txtBeginSearch.Text
         Dim sEnd As String = txtEndSearch.Text
 
-        If Len(sBegin) < 3 Then
+        If Len(sBegin) < 3 And sBegin <> "" Then
             MessageBox.Show("Search must be at least 3 characters", "Required", MessageBoxButtons.OK)
             Exit Sub
         End If
 
-        If sEnd = "" Then
+        If sEnd = "" And sBegin <> "" Then
             sEnd = txtBeginSearch.Text & "Z"
         End If
 
@@ -311,10 +317,12 @@ Public Class frmPopUpTableSingle
         End If
 
         Dim sNumberRecs As String = cbRecords.Text
+        If sNumberRecs = "Unlimited" Then sNumberRecs = 99999999
 
         Try
             sBMXADOSSCall = ""
-            sBMXADOSSCall = clsRPMSFunction.MakeBMXADOSS(sRead, sTableNameFind, sMoreData, "B", sBegin, sEnd, sNumberRecs, "", "", "", "", "")
+            ' The next page is read on the cross reference that the search used.
+            sBMXADOSSCall = clsRPMSFunction.MakeBMXADOSS(sRead, sTableNameFind, sMoreData, sCrossReference, sBegin, sEnd, sNumberRecs, "", "", "", "", "")
             mAdo = New BMXNet.BMXNetConnection(ml.bmxNetLib)
             Dim mDataAdapter As New BMXNet.BMXNetDataAdapter
             Dim mCommand As BMXNet.BMXNetCommand
@@ -330,6 +338,7 @@ Public Class frmPopUpTableSingle
             sMoreData = pc.Item("fmSeed")
             If sMoreData = 0 Then
                 cmdSearch.Enabled = True
+                cmdMore.Enabled = False
             Else
                 cmdMore.Enabled = True
             End If
@@ -353,7 +362,7 @@ Public Class frmPopUpTableSingle
                 Dim j As Integer
                 For Each row As DataRow In dt.Rows
                     For Each col As DataColumn In dt.Columns
-                        sOutArray(i) = row(col)
+                        sOutArray(i) = row(col).ToString
                         i += 1
                     Next
 

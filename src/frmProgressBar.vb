@@ -340,7 +340,7 @@ Public Class frmProgressBar
                 clsRPMSData.LoadADOTable(sBMXADOSSCall, dsDataSet, sTablePass)
                 UpdateInterval("Load Complete", "50")
             Catch ex As Exception
-                clsRPMSUtil.GenericError(ex, sRPC)
+                clsRPMSUtil.GenericError(ex, sBMXADOSSCall)
             End Try
         End If
     End Sub

@@ -35,7 +35,7 @@
         'txtResult
         '
         Me.txtResult.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.txtResult.Enabled = False
+        Me.txtResult.ReadOnly = True
         Me.txtResult.Location = New System.Drawing.Point(0, 0)
         Me.txtResult.Name = "txtResult"
         Me.txtResult.Size = New System.Drawing.Size(681, 337)

@@ -48,6 +48,7 @@ Public Class frmSiteSelect
          CheckTable(sTablePass, sOption, "2")
       Catch ex As Exception
          GenericError(ex, sRPC)
+         Exit Sub
       End Try
 
       'Display

@@ -263,6 +263,7 @@ Public Class frmTax
             clsRPMSData.CheckTable(BniLib.sTablePass, BniLib.sOption, 2, False)  'Create RPC to Save
         Catch ex As Exception
             clsRPMSUtil.GenericError(ex, BniLib.sRPC)
+            Exit Sub
         End Try
         sbrStatus.Panels(1).Text = "Saved"
         cmdSave.Enabled = False 'done for now
@@ -350,7 +351,12 @@ Public Class frmTax
         Dim nItemCount As Integer
         nItemCount = lvwTermAll.Items.Count
         For Each lvitem In lvwTermAll.Items
-            lvwTermSel.Items.Add(CType(lvitem.Clone(), ListViewItem))
+            ' An item already selected is skipped, as > skips it.
+            Dim Exist As Boolean = False
+            For Each sTemp As ListViewItem In lvwTermSel.Items
+                If sTemp.Text = lvitem.Text Then Exist = True
+            Next
+            If Not Exist Then lvwTermSel.Items.Add(CType(lvitem.Clone(), ListViewItem))
         Next lvitem
         'as soon as the item is selected, make the Save button available
         cmdSave.Enabled = True
@@ -604,6 +610,8 @@ Public Class frmTax
                 PopulateListBoxTerm(BniLib.sTablePass, lvwTermAll)
             Else
                 lvwTermAll.Items.Clear()
+                ' The next taxonomy's parent file list is loaded again.
+                lvwTermAll.Tag = ""
             End If
 
             'Populate ListBox Selected

@@ -270,8 +270,9 @@ Partial Friend Class RpmsServer
     ''' <summary>
     ''' BNI UPDATE: MODE~FILE~RECORD~LEVEL|IENS|file~field~value~~DA|... Fields are filed into the
     ''' entry their own DA names, else the call's IENS: "+1," adds an entry, "+2,N," a subentry under
-    ''' N, "?+2,N," finds the subentry under N with that .01 or adds it, "N," edits entry N. The
-    ''' table FileData answers with Error: the first entry's number, 0 when nothing was filed.
+    ''' N, "?+2,N," finds the subentry under N with that .01 or adds it, "N," edits entry N, and a
+    ''' .01 of "@" deletes it. The table FileData answers with Error: the first entry's number, 0
+    ''' when nothing was filed.
     ''' </summary>
     Private Function Update(ByVal sParams As String) As DataTable
         Dim dt As DataTable = NewTable("Error")
@@ -295,7 +296,7 @@ Partial Friend Class RpmsServer
                 Dim oMine As List(Of String()) = oFields.Where(Function(f) f(0) & "|" & f(4) = sTarget).ToList()
                 For Each sPart As String() In oMine
                     If Not oFile.Fields.Contains(sPart(1)) Then Throw New Exception("Field " & sPart(1) & " not in file " & oFile.Number)
-                    If oFile.Pointers.ContainsKey(sPart(1)) AndAlso sPart(2) <> "" AndAlso File(oFile.Pointers(sPart(1))).Find(sPart(2)) Is Nothing Then
+                    If oFile.Pointers.ContainsKey(sPart(1)) AndAlso sPart(2) <> "" AndAlso sPart(2) <> "@" AndAlso File(oFile.Pointers(sPart(1))).Find(sPart(2)) Is Nothing Then
                         Throw New Exception("Pointer " & sPart(2) & " not in file " & oFile.Pointers(sPart(1)))
                     End If
                 Next
@@ -315,10 +316,14 @@ Partial Friend Class RpmsServer
                     dr = oFile.Find(sFirst)
                     If dr Is Nothing Then Throw New Exception("Entry " & sDa & " not in file " & oFile.Number)
                 End If
+                If sResult = "0" Then sResult = dr("IEN")
+                If sOne = "@" Then
+                    oFile.Entries.Rows.Remove(dr)
+                    Continue For
+                End If
                 For Each sPart As String() In oMine
                     dr(sPart(1)) = sPart(2)
                 Next
-                If sResult = "0" Then sResult = dr("IEN")
             Next
         Catch ex As Exception
             sResult = "0"

@@ -231,6 +231,10 @@ Public Class EntryTests
         Assert.Equal({"CPHADMANAGER,CARLA"}, oManager.Skip(1).Select(Function(s) s.Split("|"c)(2)))
     End Sub
 
+    ''' <summary>
+    ''' Also: a Community setting asks for a community after its list was searched and closed with
+    ''' no pick. Find Next goes on past the last hit, and a new search text starts from the top.
+    ''' </summary>
     <Fact>
     Public Sub AConcernSetsItsTopicAndAnOtherEntryEnablesItsTextAndMakesItRequired()
         Dim oSeen, oRows As New List(Of String)
@@ -258,6 +262,15 @@ Public Class EntryTests
             .Save("Other Type of Activity is required when selecting Other") _
             .Save("Other Group Served is required when selecting Other", "txtToaO", "WALK") _
             .PickFrom("cmdAs", "Activity Setting", "COMMUNITY") _
+            .Answer(Entry, Sub(f) Driver.Press(f, "cmdCom")) _
+            .Answer("Communities", Sub(f)
+                                       For Each sSearch As String In {"SH", "G", ""}
+                                           If sSearch <> "" Then Driver.Fill(f, "txtBeginSearch", sSearch)
+                                           Driver.Press(f, "cmdSearch")
+                                       Next
+                                   End Sub) _
+            .Reply("No match for search string") _
+            .Answer("Communities", Sub(f) f.Close()) _
             .Save("Community is Required", "txtGsO", "VETERANS") _
             .PickFrom("cmdAs", "Activity Setting", "CLINIC") _
             .Answer(Entry, Sub(f) oSeen.Add(Driver.Find(Of Button)(f, "cmdCom").Enabled)) _

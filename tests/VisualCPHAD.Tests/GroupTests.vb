@@ -41,6 +41,9 @@ End Module
 <Collection("UI")>
 Public Class GroupTests
 
+    ''' <summary>
+    ''' Also: closing the comments with unsaved text and answering No keeps them open.
+    ''' </summary>
     <Fact>
     Public Sub GroupEntryFilesTheActivityWithItsCommentsForEachPerson()
         Dim oSite, oPersons, oRows, oLines As New List(Of String)
@@ -60,8 +63,10 @@ Public Class GroupTests
                            End Sub) _
             .Answer("Additional Comments", Sub(f)
                                                Driver.Fill(f, "txtComments", "GROUP NOTE")
-                                               Driver.Press(f, "cmdSave")
+                                               f.Close()
                                            End Sub) _
+            .Reply("There is Unsaved Data on the Form, Do You Still Wish to Close?", "No") _
+            .Answer("Additional Comments", Sub(f) Driver.Press(f, "cmdSave")) _
             .Save("Activity Record Saved for 3 of 3 Persons", sForm:=Group) _
             .OpenRecords("") _
             .Answer(Records, Sub(f) oRows.AddRange(Driver.Rows(f, "lvwCPHAD").Where(Function(s) s.Contains("MATERNAL")).Select(Function(s) s.Split("|"c)(2) & " " & s.Split("|"c)(3)))) _

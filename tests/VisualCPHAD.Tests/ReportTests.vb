@@ -153,14 +153,28 @@ Public Class ReportTests
     End Sub
 
     ''' <summary>
+    ''' A step that adds the row sItem, then all rows (each must come once, nRows in all), and
+    ''' clears the selected list again.
+    ''' </summary>
+    Private Shared Function AddAllOnce(ByVal d As Driver, ByVal sWindow As String, ByVal sItem As String, ByVal nRows As Integer) As Driver
+        Return d.Answer(sWindow, Sub(f)
+                                     Driver.Pick(f, "lvwTable", sItem)
+                                     Driver.Press(f, "cmdSingleAdd")
+                                     Driver.Press(f, "cmdAllAdd")
+                                     Assert.Equal(nRows, Driver.Rows(f, "lvwSelected").Count)
+                                     Driver.Press(f, "cmdAllDelete")
+                                 End Sub)
+    End Function
+
+    ''' <summary>
     ''' Steps that sign on with the records, open the general retrieval, see it refused without
     ''' print items, and choose the record selection items, up to the walk through their values.
     ''' </summary>
     Private Shared Function GeneralRetrieval(ByVal ParamArray sSelect() As String) As Driver
-        Return Choose(WithRecords().Menu("CPHAD General Retrieval") _
+        Return Choose(AddAllOnce(WithRecords().Menu("CPHAD General Retrieval") _
             .Answer("CPHAD General Retrieval", Sub(f) Driver.Press(f, "cmdOK")) _
             .Reply("You Must Select at least one Print Item") _
-            .Answer("CPHAD General Retrieval", Sub(f) Driver.Press(f, "cmdSelect")), "Record Selection Items", sSelect) _
+            .Answer("CPHAD General Retrieval", Sub(f) Driver.Press(f, "cmdSelect")), "Record Selection Items", sSelect(0), 11), "Record Selection Items", sSelect) _
             .Reply("I will now walk you through")
     End Function
 
@@ -194,7 +208,7 @@ Public Class ReportTests
                                             Driver.Find(Of DateTimePicker)(f, "dtpEnd").Value = #11/3/2026#
                                             Driver.Press(f, "cmdOK")
                                         End Sub)
-        Choose(oDriver, "GENERAL HEALTH CONCERN", "CHRONIC DISEASE", "COMMUNICABLE DISEASE")
+        Choose(AddAllOnce(oDriver, "GENERAL HEALTH CONCERN", "CHRONIC DISEASE", 5), "GENERAL HEALTH CONCERN", "CHRONIC DISEASE", "COMMUNICABLE DISEASE")
         SortPrintAndQueue(oDriver, "DATE OF ACTIVITY", 2, "DATE OF ACTIVITY:10", "PERSON PERFORMING ACTIVITY:10", "TOTAL TIME SPENT:4")
         OpenReport(oDriver, 0).Reply("Output is delimited, load into Excel?", "Yes") _
             .Answer("Report Status Check", Sub(f)

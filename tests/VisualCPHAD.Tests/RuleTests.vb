@@ -18,6 +18,9 @@ Public Class RuleTests
         Assert.Equal("03/05/2023", clsRPMSDate.IFMtoVBDateConverter("3230305.1430"))
         Assert.Equal("3230305.1430", clsRPMSDate.ConvertToFMDT("March", "5", "2023", "2", "30", "PM"))
         Assert.Equal("3230305.0030", clsRPMSDate.ConvertToFMDT("March", "5", "2023", "12", "30", "AM"))
+        Assert.Equal({"143015", "120500", "000500", "090500", "143015"}, From s In {"2:30:15 PM", "12:05:00 PM", "12:05:00 AM", "9:05:00 AM", "14:30:15"} Select clsRPMSDate.VBtoIFMTime(s))
+        clsRPMSDate.ConvertToVBNDate("Mar 05, 2023")
+        Assert.StartsWith("3/05/2023", BniLib.sVisitDisplayDate)
     End Sub
 
     <Fact>
@@ -34,9 +37,10 @@ Public Class RuleTests
     End Sub
 
     ''' <summary>
-    ''' Signed on: CheckTable without an override adds the rows again to the table, with "2" it
-    ''' replaces them; LookForError reads the update's Error column; a paged read hands back the
-    ''' seed of the next page in fmSeed.
+    ''' Signed on: a check of the connection leaves the program running; CheckTable reloads a table
+    ''' that is there, with or without "2"; LookForError reads the update's Error column, where a
+    ''' message is a failure; a paged read hands back the seed of the next page in fmSeed; a failed
+    ''' check of a user's rights takes the right to see all records away.
     ''' </summary>
     <Fact>
     Public Sub TablesLoadReloadAndPageThroughTheServer()
@@ -46,6 +50,7 @@ Public Class RuleTests
         Dim oDriver As New Driver()
         oDriver.SignOn("NURSE1", "NURSE1PW") _
             .Answer("Visual CPHAD", Sub(f)
+                                        clsRPMSData.CheckConnection(BniLib.ml)
                                         BniLib.sRPC = "BNI GET SITE USERS^101"
                                         BniLib.sTablePass = "Users101"
                                         For Each sOverride As String In {"", "", "2"}
@@ -56,6 +61,8 @@ Public Class RuleTests
                                             clsRPMSData.UpdateFileMan("E", "90510", "", "", sIens, clsRPMSFunction.BuildUpdateString("", "90510", ".09", "2.5"))
                                             oErrors.Add(clsRPMSFunction.LookForError(BniLib.sTablePass) & ":" & BniLib.sReturnStringValue)
                                         Next
+                                        BniLib.dsDataSet.Tables("FileData").Rows(0)("Error") = "ENTRY LOCKED"
+                                        oErrors.Add(clsRPMSFunction.LookForError("FileData"))
                                         For Each sSeed As String In {"", "10"}
                                             Dim oAdapter As New GalvoZa.BMXNet.BMXNetDataAdapter
                                             oAdapter.SelectCommand = New GalvoZa.BMXNet.BMXNetConnection(BniLib.ml.bmxNetLib).CreateCommand()
@@ -64,11 +71,15 @@ Public Class RuleTests
                                             oAdapter.Fill(ds)
                                             oPages.Add(ds.Tables(0).Rows.Count & ":" & ds.Tables(0).ExtendedProperties("fmSeed") & ":" & ds.Tables(0).Rows(0)("COMMUNITY"))
                                         Next
+                                        BniLib.bAllowedToSeeAllCPHDRecords = True
+                                        clsBNIRPMSData.CheckUserAllRecords("1", "101")
                                     End Sub) _
+            .Reply("Error Processing Command: BNI CHECK USER ALL RECORDS^1|101") _
+            .Answer("Visual CPHAD", Sub(f) oErrors.Add(BniLib.bAllowedToSeeAllCPHDRecords)) _
             .ExitProgram() _
             .Run(Function() New frmMain)
-        Assert.Equal({2, 4, 2}, oCounts)
-        Assert.Equal({"True:", "False:2"}, oErrors)
+        Assert.Equal({2, 2, 2}, oCounts)
+        Assert.Equal({"True:", "False:2", "True", "False"}, oErrors)
         Assert.Equal({"10:10:SAN ANTONIO", "3:0:SAN PATRICIO"}, oPages)
     End Sub
 End Class

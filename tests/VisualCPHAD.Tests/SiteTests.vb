@@ -40,6 +40,10 @@ Public Class SiteTests
         cb.SelectedIndex = cb.FindString(sName & "(")
     End Sub
 
+    ''' <summary>
+    ''' Also: a user taken off the site's list is no longer on it once saved, and closing the list
+    ''' with the change unsaved asks first.
+    ''' </summary>
     <Fact>
     Public Sub AnAddedSiteRequiresAnActivitySettingAndOffersItsCommunities()
         Dim nPages As New List(Of Integer)
@@ -75,13 +79,25 @@ Public Class SiteTests
                                                                   End Sub) _
             .Answer("Edit Site Parameters", Sub(f) Driver.Press(f, "cmdUsers")) _
             .Answer("Update those users allowed to see all Activity Records", Sub(f)
-                                                                                  AddTerms(f, 1, "EDUCATOR,ELLA")
+                                                                                  AddTerms(f, 1, "EDUCATOR,ELLA", "HEALTHREP,DANIEL")
                                                                                   Driver.Press(f, "cmdSave")
                                                                                   Driver.Press(f, "cmdClose")
                                                                               End Sub) _
             .Answer("Edit Site Parameters", Sub(f) Driver.Press(f, "cmdUsers")) _
             .Answer("Update those users allowed to see all Activity Records", Sub(f)
                                                                                   oUsers = Driver.Rows(f, "lvwTermSel")
+                                                                                  Driver.Pick(f, "lvwTermSel", "HEALTHREP,DANIEL")
+                                                                                  Driver.Press(f, "cmdSingleDelete")
+                                                                                  f.Close()
+                                                                              End Sub) _
+            .Reply("There is Unsaved Data on the Form, Do You Still Wish to Close the Form?", "No") _
+            .Answer("Update those users allowed to see all Activity Records", Sub(f)
+                                                                                  Driver.Press(f, "cmdSave")
+                                                                                  Driver.Press(f, "cmdClose")
+                                                                              End Sub) _
+            .Answer("Edit Site Parameters", Sub(f) Driver.Press(f, "cmdUsers")) _
+            .Answer("Update those users allowed to see all Activity Records", Sub(f)
+                                                                                  oUsers.AddRange(Driver.Rows(f, "lvwTermSel"))
                                                                                   f.Close()
                                                                               End Sub) _
             .Answer("Edit Site Parameters", Sub(f) Driver.Press(f, "cmdSave")) _
@@ -112,7 +128,7 @@ Public Class SiteTests
             .ExitProgram() _
             .Run(Function() New frmMain, 150)
         Assert.Equal(New Integer() {10, 1}, nPages)
-        Assert.Equal(New String() {"5|EDUCATOR,ELLA"}, oUsers)
+        Assert.Equal(New String() {"5|EDUCATOR,ELLA", "4|HEALTHREP,DANIEL", "5|EDUCATOR,ELLA"}, oUsers)
         Assert.Equal(New String() {"2|CROWNPOINT|NM", "20|ZUNI|NM"}, oCommunities)
         Assert.Equal("105~RIVERTON CHAPTER HOUSE|1|BNI SAN JUAN COMMUNITIES", sParameters)
     End Sub
@@ -176,6 +192,9 @@ Public Class SiteTests
                       "TYPE OF ACTIVITY BY CODE/10      SCREENING/20      HOME VISIT/30      PRESENTATION/40      HEALTH FAIR/99      OTHER ACTIVITY"}, oLists)
     End Sub
 
+    ''' <summary>
+    ''' Also: the taxonomy shown before Add Taxonomy lists its members again when picked again.
+    ''' </summary>
     <Fact>
     Public Sub AnAddedTaxonomyIsListedAndKeepsTheCommunitiesSaved()
         Dim oMembers As New List(Of String)
@@ -198,6 +217,8 @@ Public Class SiteTests
                                                   Driver.Press(f, "cmdOK")
                                               End Sub) _
             .Answer("Add/Edit Taxonomy", Sub(f)
+                                             PickTaxonomy(f, "BNI SAN JUAN COMMUNITIES")
+                                             oMembers.AddRange(Driver.Rows(f, "lvwTermSel"))
                                              PickTaxonomy(f, "BNI NORTH COMMUNITIES")
                                              AddTerms(f, 0, "ALBUQUERQUE", "CROWNPOINT", "GALLUP")
                                              Driver.Press(f, "cmdSave")
@@ -205,9 +226,9 @@ Public Class SiteTests
                                          End Sub)
         OpenTaxonomies(oDriver, Sub(f)
                                     PickTaxonomy(f, "BNI NORTH COMMUNITIES")
-                                    oMembers = Driver.Rows(f, "lvwTermSel")
+                                    oMembers.AddRange(Driver.Rows(f, "lvwTermSel"))
                                 End Sub).ExitProgram().Run(Function() New frmMain)
-        Assert.Equal(New String() {"ALBUQUERQUE|1", "CROWNPOINT|2", "GALLUP|3"}, oMembers)
+        Assert.Equal(New String() {"SAN JUAN|9", "SAN RAFAEL|15", "ALBUQUERQUE|1", "CROWNPOINT|2", "GALLUP|3"}, oMembers)
     End Sub
 
     <Fact>
@@ -233,20 +254,23 @@ Public Class SiteTests
         Assert.Equal(New String() {"SAN JUAN|9", "TAOS|18"}, oMembers)
     End Sub
 
+    ''' <summary>
+    ''' Add all lists each community once, also those the taxonomy holds already.
+    ''' </summary>
     <Fact>
     Public Sub AddAllPutsEveryCommunityInTheTaxonomy()
-        Dim nMembers As Integer
+        Dim nMembers As New List(Of Integer)
         Dim oDriver As New Driver()
         OpenTaxonomies(oDriver.SignOn("NURSE1", "NURSE1PW"), Sub(f)
                                                                  PickTaxonomy(f, "BNI SAN JUAN COMMUNITIES")
-                                                                 Driver.Press(f, "cmdAllDelete")
                                                                  Driver.Press(f, "cmdAllAdd")
+                                                                 nMembers.Add(Driver.Rows(f, "lvwTermSel").Count)
                                                                  Driver.Press(f, "cmdSave")
                                                              End Sub)
         OpenTaxonomies(oDriver, Sub(f)
                                     PickTaxonomy(f, "BNI SAN JUAN COMMUNITIES")
-                                    nMembers = Driver.Rows(f, "lvwTermSel").Count
+                                    nMembers.Add(Driver.Rows(f, "lvwTermSel").Count)
                                 End Sub).ExitProgram().Run(Function() New frmMain)
-        Assert.Equal(20, nMembers)
+        Assert.Equal({20, 20}, nMembers)
     End Sub
 End Class

@@ -1,4 +1,4 @@
-Imports BMXNet
+Imports GalvoZa.BMXNet
 
 Public Class frmSiteUserSelect
 

@@ -1,6 +1,6 @@
 Imports System.Data
 Imports System.Data.SqlClient
-Imports BMXNet
+Imports GalvoZa.BMXNet
 Public Class frmStatus
 
     Public Sub New()

@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports BMXNet
+Imports GalvoZa.BMXNet
 
 Public Class frmTableListing
 

@@ -61,7 +61,6 @@ Partial Public Class frmGenRetSelector
         With Me.lvwTable                                  'Set Table Information Label
             .Text = sPopUpTableGroupBoxText
         End With
-        Dim Tbl As DataTable, ListView As ListView, StringArray() As String, row As DataRow, ColNum As Integer, TypeFlag As Boolean = False, R As Integer, RowNum As Integer
         Try
             ' The rows come from the table named in sTablePass, not from the title or caption
             ' passed in. Both lists are rebuilt, so earlier picks are cleared.
@@ -80,7 +79,6 @@ Partial Public Class frmGenRetSelector
     Private Sub PopulateListBox(ByVal sTable As String, ByVal ListView As ListView, Optional ByVal SelectedListView As ListView = Nothing)
 
         Try
-            Dim sDatabase As String
             With ListView
                 .Columns.Clear()
                 .Items.Clear()
@@ -183,7 +181,7 @@ Partial Public Class frmGenRetSelector
     End Sub
 
     Private Sub lvwSelected_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lvwSelected.DragDrop
-        Dim Duplicate As Boolean = False, intR As Integer, siS As Integer, intC As Integer, intIC As Integer = lvwTable.Items.Count, intCC As Integer = Me.lvwTable.Columns.Count, intRC As Integer = 0
+        Dim Duplicate As Boolean = False, siS As Integer, intC As Integer, intCC As Integer = Me.lvwTable.Columns.Count, intRC As Integer = 0
 
         ' The dragged data is not read. Every selected row of lvwTable is copied, so dragging
         ' one row of a multi-selection brings all of them.
@@ -219,7 +217,6 @@ Partial Public Class frmGenRetSelector
     End Sub
 
     Private Sub lvwTermSel_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lvwSelected.DragEnter
-        Dim intCC As Integer = lvwTable.Columns.Count, intC As Integer = 0
         e.Effect = DragDropEffects.Copy
     End Sub
 
@@ -253,7 +250,7 @@ Partial Public Class frmGenRetSelector
     End Sub
 
     Private Sub cmdSingleAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSingleAdd.Click
-        Dim Duplicate As Boolean = False, intR As Integer, siS As Integer, intC As Integer, intIC As Integer = lvwTable.Items.Count, intCC As Integer = Me.lvwTable.Columns.Count, intRC As Integer = 0
+        Dim Duplicate As Boolean = False, siS As Integer, intC As Integer, intCC As Integer = Me.lvwTable.Columns.Count, intRC As Integer = 0
         Try
             For Each item As ListViewItem In lvwTable.Items
                 Duplicate = False
@@ -282,7 +279,7 @@ Partial Public Class frmGenRetSelector
     End Sub
 
     Private Sub cmdAllAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAllAdd.Click
-        Dim intR As Integer, siS As Integer, intC As Integer, intIC As Integer = lvwTable.Items.Count, intCC As Integer = Me.lvwTable.Columns.Count
+        Dim siS As Integer, intC As Integer, intCC As Integer = Me.lvwTable.Columns.Count
         Try
             For Each item As ListViewItem In lvwTable.Items
                 ' A row already selected is skipped, as > and a drop skip it.

@@ -56,8 +56,6 @@ Partial Public Class frmPopUpTable
     End Sub
 
     Private Sub PopulateSelectedTable(ByVal sPst As String)
-        Dim nO As Integer
-
         ' An empty string leaves the selected list as it is.
         If sPst = "" Then Exit Sub
         With lvwSelected
@@ -236,8 +234,6 @@ Partial Public Class frmPopUpTable
     End Sub
 
     Private Sub lvwTermSel_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lvwSelected.DragEnter
-        Dim nCols As Integer = lvwTable.Columns.Count
-        Dim nI As Integer = 0
         e.Effect = DragDropEffects.Copy
     End Sub
 
@@ -314,7 +310,7 @@ Partial Public Class frmPopUpTable
 
     Private Sub cmdAllAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAllAdd.Click
         Dim oLvItem As ListViewItem
-        Dim nIdx, nCol, nCols, nI As Integer
+        Dim nIdx, nCol, nCols As Integer
 
         Try
             nCols = lvwTable.Items.Count
@@ -349,8 +345,6 @@ Partial Public Class frmPopUpTable
 
     Private Sub cmdSingleDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSingleDelete.Click
         Dim oLvItem As ListViewItem
-        Dim nItem As Integer = lvwSelected.Items.Count
-        Dim sText As String
 
         For Each oLvItem In lvwSelected.Items
             If oLvItem.Selected = True Then
@@ -634,7 +628,6 @@ Partial Public Class frmPopUpTable
     End Sub
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Dim oLvItem As ListViewItem
-        Dim oLv As ListView
         Dim sItems() As String
         Dim nI As Integer
 

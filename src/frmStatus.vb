@@ -24,7 +24,6 @@ Public Class frmStatus
         ' Reads whichever table sTablePass names, so callers must set sTablePass and fill that
         ' table before calling.
         Dim tbl As DataTable = dsDataSet.Tables(sTablePass)    'dataset was filled in CheckTable above by running RPC
-        Dim intColumn As Integer
         Dim intRow As Integer
 
         'LOAD HEADERS

@@ -19,32 +19,24 @@ Public Class frmAddTax
     Private Sub DoAddTax()
         Try
             '#5 NAME (FREE TEXT): .01 Required X(30)
-            Dim rpcName As String
             Dim Data As String = ""
 
-            rpcName = "BGO PUT CATALOG"
-
             Dim fileNumber As String = "9002226"
-            Dim fields As String = ""
 
             Dim iens As String
-            Dim flags As String
-            Dim Value As String
-            Dim rtnval As String
 
             ' "+1," asks for a new entry rather than updating an existing one.
             iens = "+1,"
-            flags = "" 'this kind of denotes whether data is being added or deleted
 
 
-            Data = clsRPMSFunction.BuildUpdateString(Data, "9002226", ".01", txtTax.Text, "", "")
-            Data = clsRPMSFunction.BuildUpdateString(Data, "9002226", ".02", txtBd.Text, "", "")
+            Data = clsRPMSFunction.BuildUpdateString(Data, fileNumber, ".01", txtTax.Text, "", "")
+            Data = clsRPMSFunction.BuildUpdateString(Data, fileNumber, ".02", txtBd.Text, "", "")
             ' Only the date part of Today, its first space-separated piece, is converted to
             ' internal form.
-            Data = clsRPMSFunction.BuildUpdateString(Data, "9002226", ".09", clsRPMSDate.VBDateConvertertoIFM(clsRPMSFunction.GetPiece(Today, " ", 1, "")), "", "")
-            Data = clsRPMSFunction.BuildUpdateString(Data, "9002226", ".12", "32", "", "")
-            Data = clsRPMSFunction.BuildUpdateString(Data, "9002226", ".14", "B", "", "") 'SC?
-            Data = clsRPMSFunction.BuildUpdateString(Data, "9002226", ".15", "9999999.05", "", "")
+            Data = clsRPMSFunction.BuildUpdateString(Data, fileNumber, ".09", clsRPMSDate.VBDateConvertertoIFM(clsRPMSFunction.GetPiece(Today, " ", 1, "")), "", "")
+            Data = clsRPMSFunction.BuildUpdateString(Data, fileNumber, ".12", "32", "", "")
+            Data = clsRPMSFunction.BuildUpdateString(Data, fileNumber, ".14", "B", "", "") 'SC?
+            Data = clsRPMSFunction.BuildUpdateString(Data, fileNumber, ".15", "9999999.05", "", "")
 
             clsRPMSData.UpdateFileMan("A", fileNumber, "", "", iens, Data)
 

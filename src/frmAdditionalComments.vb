@@ -9,8 +9,8 @@ Public Class frmAdditionalComments
     Private Sub frmAdditionalComments_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If sbrStatus.Panels(1).Text = "Not Saved" Then
 
-            Dim sProc As String = CStr(MessageBox.Show("There is Unsaved Data on the Form, Do You Still Wish to Close?", "Unsaved", MessageBoxButtons.YesNo))
-            If sProc = 7 Then e.Cancel = True
+            Dim sProc As String = MessageBox.Show("There is Unsaved Data on the Form, Do You Still Wish to Close?", "Unsaved", MessageBoxButtons.YesNo)
+            If sProc = vbNo Then e.Cancel = True
         End If
     End Sub
     Private Sub frmAdditionalComments_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

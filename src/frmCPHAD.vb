@@ -625,7 +625,7 @@ Public Class frmCPHAD
                                     GetPiece(sSelectedItemString, R, 2) & _
                                     " to your Site Parameter file taxonomy?", "Add", _
                                     MessageBoxButtons.YesNo)
-                    If CDbl(Result) = vbNo Then Exit Sub
+                    If Result = vbNo Then Exit Sub
                     ' DoSaveCommunity leaves DataMode "Add" and bFormSaved True behind; the record
                     ' itself is still to be saved, in its own mode.
                     Dim sMode As String = DataMode

@@ -199,7 +199,7 @@ Public Class frmCPHADSelector
             Exit Sub
         End If
         Try
-            iret = CStr(MessageBox.Show("Are you sure you want to delete?", "Confirm", MessageBoxButtons.YesNo))
+            iret = MessageBox.Show("Are you sure you want to delete?", "Confirm", MessageBoxButtons.YesNo)
             If iret = System.Windows.Forms.DialogResult.No Then       'if user pressed no, return
                 Exit Sub
             Else

@@ -484,8 +484,7 @@ Public Class frmFormTerm
 
         If sbrStatus.Panels(1).Text = "Not Saved" Then
             sMsg = (MsgBox("There is Unsaved Data on the Form, Do You Still Wish to Close the Form?", MsgBoxStyle.YesNo))
-            ' 7 is the No answer from MsgBox, which is compared here after conversion to a string.
-            If sMsg = 7 Then
+            If sMsg = vbNo Then
                 Me.DialogResult = DialogResult.None
                 Exit Sub
             End If
@@ -500,7 +499,7 @@ Public Class frmFormTerm
         Dim sMsg As String
         If sbrStatus.Panels(1).Text = "Not Saved" Then
             sMsg = (MsgBox("There is Unsaved Data on the Form, Do You Still Wish to Close the Form?", MsgBoxStyle.YesNo))
-            If sMsg = 7 Then
+            If sMsg = vbNo Then
                 e.Cancel = True
                 Exit Sub
             End If

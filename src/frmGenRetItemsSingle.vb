@@ -175,7 +175,7 @@ Public Class frmGenRetItemsSingle
 
         If Me.txtBeginSearch.Text = "" Then
             Dim ans As Integer = MessageBox.Show("Do you wish to load the entire table, it could take a few moments?", "Are You Sure?", MessageBoxButtons.YesNo)
-            If ans = 7 Then
+            If ans = vbNo Then
                 Exit Sub
             End If
 

@@ -544,8 +544,8 @@ Partial Public Class frmGenRetSelector
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If sbrStatus.Text = Text & " Saved" Then Close() : Exit Sub     'Changes Saved, close form, otherwise ask
         Dim sAns As String = MessageBox.Show("There is Unsaved Data on the Form, continue?", "Unsaved", MessageBoxButtons.YesNo)
-        ' 7 is the value of DialogResult.No. Any other answer closes the form without saving.
-        If sAns = 7 Then
+        ' Any answer but No closes the form without saving.
+        If sAns = vbNo Then
             'Stay on form
         Else
             Close()

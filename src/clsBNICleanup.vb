@@ -33,9 +33,9 @@ Public Class clsBNICleanup
     Public Shared Sub CleanUpVisitVariables()
         nGenCtr = 0            'generic counter used by everyone
         sVisitDateSel = ""      'visit date selected
-        ' nBniVien is a string: CStr(0) stores "0", unlike the other IEN values here, which are
-        ' cleared to "".
-        nBniVien = CStr(0)      'ien of file 90002
+        ' nBniVien is a string set to "0", unlike the other IEN values here, which are cleared to
+        ' "".
+        nBniVien = "0"          'ien of file 90002
         bBniVien = False        'is there a current visit ien
         sBniVien = ""           'current visit ien
         sVacuity = ""           'vacuity

@@ -168,7 +168,7 @@ Public Class clsRPMSData
     ''' Always replaces table sTbp with a fresh copy built from the nsbmxadoss call string.
     ''' </summary>
     Public Shared Sub ReloadTable(ByVal sR As String, ByVal sDaString As String, ByVal sTbp As String, Optional ByVal idx As String = "", Optional ByVal st As String = "", Optional ByVal sp As String = "")
-        sRPC = clsRPMSFunction.nsbmxadoss(sR, sDaString, idx, st, sp, CStr(9999999), "", "", "", "", "")
+        sRPC = clsRPMSFunction.nsbmxadoss(sR, sDaString, idx, st, sp, "9999999", "", "", "", "", "")
         sTablePass = sTbp
         sOption = "Generic"
         '2 - means that there is an error of some sort - reload table from mumps

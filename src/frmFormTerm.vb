@@ -290,9 +290,9 @@ Public Class frmFormTerm
 
             'Set up the file number
             If BniLib.sFormTerm = "AUT" Then
-                sFl = CStr(90512.11201)
+                sFl = "90512.11201"
             ElseIf BniLib.sFormTerm = "COM" Then
-                sFl = CStr(90512.11101)
+                sFl = "90512.11101"
             End If
 
             ' Each selected item is sent as its own update; DoSave finds it under the site or adds

@@ -202,7 +202,7 @@ Public Class frmGenRetItemsSingle
             Dim sMax As String = Me.cbRecords.Text
             If sMax = "Unlimited" Then
                 ' "Unlimited" is sent as a number so the server always receives a numeric maximum.
-                sMax = CStr(99999999)
+                sMax = "99999999"
             End If
             BniLib.sTablePass = "TemporarySearch"
             If BniLib.sLookupCrossReference = "" Then
@@ -300,7 +300,7 @@ Public Class frmGenRetItemsSingle
             Exit Sub
         End If
         Dim sMax As String = Me.cbRecords.Text
-        If sMax = "Unlimited" Then sMax = CStr(99999999)
+        If sMax = "Unlimited" Then sMax = "99999999"
         Try
             BniLib.sBMXADOSSCall = ""
 

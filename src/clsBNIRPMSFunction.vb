@@ -18,12 +18,10 @@ Public Class clsBNIRPMSFunction
         Dim dr As DataRow
         Dim dt As DataTable
         Dim dc As DataColumn
-        Dim key As String
         dt = dsDataSet.Tables(sTablePass)
         For Each dr In dt.Rows
             For Each dc In dt.Columns
-                key = CStr(dr(dc))
-                Return key
+                Return CStr(dr(dc))
             Next 'cell
         Next 'row
         Return ""

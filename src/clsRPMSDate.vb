@@ -63,12 +63,9 @@ Public Class clsRPMSDate
         ' padded and must already be two digits.
         BNItime = BNIHour + BNIMin
 
-        Dim BNIDT As String
         ' If the month name matches none of the twelve above, the month part is empty and the
         ' result is two characters shorter.
-        BNIDT = BNIYear - 1700 & BNImonth & BNIdate & "." & BNItime
-
-        Return BNIDT
+        Return BNIYear - 1700 & BNImonth & BNIdate & "." & BNItime
 
     End Function
     Public Shared Function ConvertToFMD(ByVal BNIMon As String, ByVal BNIDay As String, ByVal BNIYear As String) As String
@@ -105,10 +102,7 @@ Public Class clsRPMSDate
             BNIDay = "0" + BNIDay
         End If
 
-        Dim BNId As String
-        BNId = BNIYear - 1700 & BNImonth & BNIDay
-
-        Return BNId
+        Return BNIYear - 1700 & BNImonth & BNIDay
 
     End Function
     Public Shared Function ConvertToFMDTN(ByVal BNIMon As String, ByVal BNIDay As String, ByVal BNIYear As String, ByVal BNIHour As String, ByVal BNIMin As String, ByVal BNIAmpm As String) As String
@@ -144,10 +138,7 @@ Public Class clsRPMSDate
 
         BNItime = BNIHour + BNIMin
 
-        Dim BNIDT As String
-        BNIDT = BNIYear - 1700 & BNImonth & BNIdate & "." & BNItime
-
-        Return BNIDT
+        Return BNIYear - 1700 & BNImonth & BNIdate & "." & BNItime
     End Function
     Public Shared Function ConvertToFMDN(ByVal BNIMon As String, ByVal BNIDay As String, ByVal BNIYear As String) As String
         Dim BNImonth As String
@@ -163,10 +154,7 @@ Public Class clsRPMSDate
             BNIDay = "0" + BNIDay
         End If
 
-        Dim BNId As String
-        BNId = BNIYear - 1700 & BNImonth & BNIDay
-
-        Return BNId
+        Return BNIYear - 1700 & BNImonth & BNIDay
     End Function
 
     Public Shared Function FullMonthConvert(ByVal Month As String) As String
@@ -254,9 +242,7 @@ Public Class clsRPMSDate
         h1 = clsRPMSFunction.GetPiece(sPart, ":", 1, "")
         mn1 = clsRPMSFunction.GetPiece(sPart, ":", 2, "")
 
-        Dim sDateTime As String = ConvertToFMDTN(m1, d1, y1, h1, mn1, ampm1)
-
-        Return sDateTime
+        Return ConvertToFMDTN(m1, d1, y1, h1, mn1, ampm1)
 
     End Function
 

@@ -41,7 +41,6 @@ Public Class clsRPMSOffice
             If File.Exists(sFn & ".xls") Then
                 File.Delete(sFn & ".xls")
             End If
-            oExcel = New Object
             oExcel = CreateObject("Excel.Application")
             oExcel.Workbooks.OpenText(sFn, 437, 1, Microsoft.Office.Interop.Excel.XlTextParsingType.xlDelimited, Microsoft.Office.Interop.Excel.XlTextQualifier.xlTextQualifierDoubleQuote, False, False, False, False, False, True, "~", , , , , True)
 
@@ -64,7 +63,6 @@ Public Class clsRPMSOffice
         Dim oExcel As Object
         Dim oRange As Microsoft.Office.Interop.Excel.Range
         Try
-            oExcel = New Object
             oExcel = CreateObject("Excel.Application")
             oExcel.Workbooks.Open(sFn)
             oRange = oExcel.Range("A1:A65536", "Z1:Z65536")
@@ -97,7 +95,6 @@ Public Class clsRPMSOffice
     Public Shared Sub DoWord(ByVal ds As DataSet, ByVal dtName As String, ByVal sFn As String)
         Dim dt As DataTable
         Dim oWord As Object
-        oWord = New Object
         oWord = CreateObject("Word.Application")
 
         Try
@@ -131,7 +128,6 @@ Public Class clsRPMSOffice
     ''' </summary>
     Public Shared Sub OpenWord(ByVal sFn As String, ByVal sCap As String)
         Dim oWord As Object
-        oWord = New Object
         oWord = CreateObject("Word.Application")
         Try
 

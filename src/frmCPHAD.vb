@@ -160,11 +160,10 @@ Public Class frmCPHAD
         '------------------------------------------------------------------------
         'Load Comments filed into CPHD AMC
         If DataMode = "Add" Then Exit Sub
-        Dim sGetComments As String = "BNI GET CPHD COMMENTS^" & sCPHDRecordSelected
         txtComments.SelectedText = ""
         Try
             txtComments.Text = ""
-            sRPC = sGetComments
+            sRPC = "BNI GET CPHD COMMENTS^" & sCPHDRecordSelected
             sTablePass = "Comments"
             sOption = "Generic"
             CheckTable(sTablePass, sOption, 2)
@@ -260,8 +259,7 @@ Public Class frmCPHAD
         End If
         ' This repeats the LostFocus check because the box may never have had focus, for example
         ' when an existing value was loaded in Edit mode.
-        Dim bTs As Boolean = CheckTimeSpent(txtTs.Text)
-        If Not bTs Then
+        If Not CheckTimeSpent(txtTs.Text) Then
             MessageBox.Show("Time Spent must be in .25 increments", "Required", MessageBoxButtons.OK)
             Exit Sub
         End If
@@ -644,8 +642,7 @@ Public Class frmCPHAD
     End Sub
 
     Private Sub txtTs_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTs.LostFocus
-        Dim bTs As Boolean = CheckTimeSpent(txtTs.Text)
-        If Not bTs Then
+        If Not CheckTimeSpent(txtTs.Text) Then
             MessageBox.Show("Time Spent must be in .25 increments", "Required", MessageBoxButtons.OK)
             ' Focus is returned so the value is fixed before the user moves on. DoSave checks it
             ' again regardless.

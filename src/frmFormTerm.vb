@@ -68,12 +68,10 @@ Public Class frmFormTerm
 
     Private Sub Com()
 
-        Dim sZero As String
         Dim drComs As DataRow
         Dim dtComs As DataTable
         Dim nRow As Integer
         Dim dcCom As DataColumn
-        Dim sOne As String
         Dim drComsSel As DataRow
         Dim dtComsSel As DataTable
         Dim nRowSel As Integer
@@ -100,13 +98,12 @@ Public Class frmFormTerm
                 txtTerm.Visible = False
                 cmdAdd.Visible = False
 
-                sZero = clsRPMSFunction.MakeBMXADOSS(BniLib.sRead, _
-                "COMMUNITY", "", "B", "", "", _
-                9999999, "", "", "", "", "")
                 ' CheckTable reads sRPC, sTablePass and sOption from BniLib, so all three must be
                 ' set before the call. The result appears in BniLib.dsDataSet under the sTablePass
                 ' name.
-                BniLib.sRPC = sZero
+                BniLib.sRPC = clsRPMSFunction.MakeBMXADOSS(BniLib.sRead, _
+                "COMMUNITY", "", "B", "", "", _
+                9999999, "", "", "", "", "")
                 BniLib.sTablePass = "Communities"
                 BniLib.sOption = "Generic"
                 clsRPMSData.CheckTable(BniLib.sTablePass, BniLib.sOption, 2, False)
@@ -128,10 +125,9 @@ Public Class frmFormTerm
                     nRow += 1
                 Next drComs
                 ' The call name and the site IEN are joined by a caret.
-                sOne = "BNI GET SITE COMMUNITIES^" & _
+                BniLib.sRPC = "BNI GET SITE COMMUNITIES^" & _
                     clsRPMSFunction.GetPiece(BniLib.sSitePicked, _
                     BniLib.R, 1, "")
-                BniLib.sRPC = sOne
                 BniLib.sTablePass = "CommunitiesSelected"
                 BniLib.sOption = "Generic"
                 clsRPMSData.CheckTable(BniLib.sTablePass, BniLib.sOption, 2, False)

@@ -222,8 +222,7 @@ Public Class frmGenRetItemsSingle
                 oda.SelectCommand = ocmd
                 Dim ds As New Data.DataSet
                 oda.Fill(ds)
-                Dim dT As New DataTable
-                dT = ds.Tables(0)
+                Dim dT As DataTable = ds.Tables(0)
                 BniLib.pc = dT.ExtendedProperties
                 ' A nonzero fmSeed means the server holds more rows than this page. More is
                 ' enabled and Search is locked until the Begin text or the record count changes.
@@ -315,8 +314,7 @@ Public Class frmGenRetItemsSingle
             oda.SelectCommand = ocmd
             Dim ds As New Data.DataSet
             oda.Fill(ds)
-            Dim dT As New DataTable
-            dT = ds.Tables(0)
+            Dim dT As DataTable = ds.Tables(0)
             BniLib.pc = dT.ExtendedProperties
             BniLib.sMoreData = BniLib.pc("fmSeed")
             If BniLib.sMoreData <> 0 Then

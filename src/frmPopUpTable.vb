@@ -452,7 +452,6 @@ Partial Public Class frmPopUpTable
             da.SelectCommand = cmd
             iDs = New DataSet
             da.Fill(iDs)
-            iTable = New DataTable
             iTable = iDs.Tables(0)
             pc = iTable.ExtendedProperties
             ' A fmSeed of 0 means the server has no more rows in this range. Any other value is
@@ -574,7 +573,6 @@ Partial Public Class frmPopUpTable
             da.SelectCommand = cmd
             iDs = New DataSet
             da.Fill(iDs)
-            iTable = New DataTable
             iTable = iDs.Tables(0)
             pc = iTable.ExtendedProperties
             'Mod to Fileman 22

@@ -230,8 +230,7 @@ Public Class frmPopUpTableSingle
             ' a search.
             Dim dsDataSet As New DataSet
             mDataAdapter.Fill(dsDataSet)
-            Dim dt As New DataTable
-            dt = dsDataSet.Tables.Item(0)
+            Dim dt As DataTable = dsDataSet.Tables.Item(0)
             pc = dt.ExtendedProperties
             ' A nonzero fmSeed means the server has more rows past this batch; More passes it back
             ' as the third argument to continue from there.
@@ -331,8 +330,7 @@ Public Class frmPopUpTableSingle
             mDataAdapter.SelectCommand = mCommand
             Dim dsDataSet As New DataSet
             mDataAdapter.Fill(dsDataSet)
-            Dim dt As New DataTable
-            dt = dsDataSet.Tables.Item(0)
+            Dim dt As DataTable = dsDataSet.Tables.Item(0)
 
             pc = dt.ExtendedProperties
             sMoreData = pc.Item("fmSeed")

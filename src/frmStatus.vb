@@ -111,10 +111,8 @@ Public Class frmStatus
                 Exit Sub
             End If
 
-            Dim sRpcR As String = "BNI GET REPORT OUTPUT D^"
-
             'CREATE GLOBALS FOR WORD
-            sRPC = sRpcR & sReportIEN
+            sRPC = "BNI GET REPORT OUTPUT D^" & sReportIEN
             sTablePass = "CPHAD Report Delimited"
             sOption = "Generic"
 
@@ -144,10 +142,8 @@ Public Class frmStatus
 
         Try
 
-            Dim sRpcR As String = "BNI CHECK REPORT STATUS^"
-
             ' DUZ limits the status list to the current user's jobs.
-            sRPC = sRpcR & DUZ
+            sRPC = "BNI CHECK REPORT STATUS^" & DUZ
 
             sOption = "Generic"
             sTablePass = "ReportStatus"
@@ -226,8 +222,6 @@ Public Class frmStatus
         Dim sR As String = ""
 
         Try
-            Dim sRpcR As String = "BNI DELETE REPORT^"
-
             For Each Itm In lvwStatus.Items
 
                 ' Unfinished reports are unchecked, so they are never sent for deletion even if
@@ -249,7 +243,7 @@ Public Class frmStatus
                 Exit Sub
             End If
 
-            sRPC = sRpcR & sR
+            sRPC = "BNI DELETE REPORT^" & sR
 
             sOption = "Generic"
 

@@ -4,7 +4,7 @@ Public Class frmGenRetItemsSingle
     ' The cross reference of the last search, which More pages on.
     Private sCrossReference As String = "B"
 
-    Private Sub frmPopUpTableSingle_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmGenRetItemsSingle_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Cleared so the caller sees False unless a row is actually picked.
         BniLib.bSaved = False
         Me.gbTable.Text = BniLib.sPopUpTableGroupBoxText

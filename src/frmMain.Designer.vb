@@ -23,7 +23,7 @@ Partial Class frmMain
     Friend WithEvents tltMain As System.Windows.Forms.ToolTip
     Friend WithEvents imlToolBar As System.Windows.Forms.ImageList
     Friend WithEvents tsMain As System.Windows.Forms.ToolStrip
-    Friend WithEvents tsbLetter As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsbRs As System.Windows.Forms.ToolStripButton
     Friend WithEvents tsbExit As System.Windows.Forms.ToolStripButton
     Friend WithEvents ofdLetter As System.Windows.Forms.OpenFileDialog
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
@@ -43,7 +43,7 @@ Partial Class frmMain
         Me.tvwMenu = New System.Windows.Forms.TreeView
         Me.tltMain = New System.Windows.Forms.ToolTip(Me.components)
         Me.tsMain = New System.Windows.Forms.ToolStrip
-        Me.tsbLetter = New System.Windows.Forms.ToolStripButton
+        Me.tsbRs = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
         Me.tsbExit = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator
@@ -104,21 +104,21 @@ Partial Class frmMain
         '
         'tsMain
         '
-        Me.tsMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsbLetter, Me.ToolStripSeparator3, Me.tsbExit, Me.ToolStripSeparator6, Me.tsbHelp, Me.ToolStripSeparator1, Me.tsbAbout})
+        Me.tsMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsbRs, Me.ToolStripSeparator3, Me.tsbExit, Me.ToolStripSeparator6, Me.tsbHelp, Me.ToolStripSeparator1, Me.tsbAbout})
         Me.tsMain.Location = New System.Drawing.Point(0, 0)
         Me.tsMain.Name = "tsMain"
         Me.tsMain.Size = New System.Drawing.Size(535, 25)
         Me.tsMain.TabIndex = 3
         Me.tsMain.Text = "ToolStrip1"
         '
-        'tsbLetter
+        'tsbRs
         '
-        Me.tsbLetter.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
-        Me.tsbLetter.Image = CType(resources.GetObject("tsbLetter.Image"), System.Drawing.Image)
-        Me.tsbLetter.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.tsbLetter.Name = "tsbLetter"
-        Me.tsbLetter.Size = New System.Drawing.Size(78, 22)
-        Me.tsbLetter.Text = "Report Status"
+        Me.tsbRs.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Text
+        Me.tsbRs.Image = CType(resources.GetObject("tsbRs.Image"), System.Drawing.Image)
+        Me.tsbRs.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsbRs.Name = "tsbRs"
+        Me.tsbRs.Size = New System.Drawing.Size(78, 22)
+        Me.tsbRs.Text = "Report Status"
         '
         'ToolStripSeparator3
         '

@@ -360,10 +360,7 @@ Public Class frmMain
         Call DoClose()
     End Sub
 
-    ''' <summary>
-    ''' This handler is wired to tsbLetter, the button labelled "Report Status".
-    ''' </summary>
-    Private Sub tsbRs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbLetter.Click
+    Private Sub tsbRs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbRs.Click
         Dim oStatusReport As New frmStatus
         oStatusReport.ShowDialog()
     End Sub

@@ -233,7 +233,7 @@ Partial Public Class frmPopUpTable
         DoDragDrop(lvwTable.SelectedItems(0), DragDropEffects.All)
     End Sub
 
-    Private Sub lvwTermSel_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lvwSelected.DragEnter
+    Private Sub lvwSelected_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles lvwSelected.DragEnter
         e.Effect = DragDropEffects.Copy
     End Sub
 

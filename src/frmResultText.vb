@@ -1,6 +1,6 @@
 Public Class frmResultText
 
-    Private Sub frmResult_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmResultText_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Left True when the window is closed other than by OK; only cmdOK_Click clears it.
         bXbuttonClicked = True
         LoadResult()

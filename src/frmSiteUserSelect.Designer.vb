@@ -20,7 +20,7 @@
     Private Sub InitializeComponent()
         Me.gbUser = New System.Windows.Forms.GroupBox()
         Me.lvwUser = New System.Windows.Forms.ListView()
-        Me.cmdTax = New System.Windows.Forms.Button()
+        Me.cmdUser = New System.Windows.Forms.Button()
         Me.gbSite = New System.Windows.Forms.GroupBox()
         Me.lvwSite = New System.Windows.Forms.ListView()
         Me.cmdSite = New System.Windows.Forms.Button()
@@ -32,7 +32,7 @@
         'gbUser
         '
         Me.gbUser.Controls.Add(Me.lvwUser)
-        Me.gbUser.Controls.Add(Me.cmdTax)
+        Me.gbUser.Controls.Add(Me.cmdUser)
         Me.gbUser.Location = New System.Drawing.Point(3, 58)
         Me.gbUser.Name = "gbUser"
         Me.gbUser.Size = New System.Drawing.Size(438, 49)
@@ -51,14 +51,14 @@
         Me.lvwUser.UseCompatibleStateImageBehavior = False
         Me.lvwUser.View = System.Windows.Forms.View.Details
         '
-        'cmdTax
+        'cmdUser
         '
-        Me.cmdTax.Location = New System.Drawing.Point(347, 16)
-        Me.cmdTax.Name = "cmdTax"
-        Me.cmdTax.Size = New System.Drawing.Size(75, 23)
-        Me.cmdTax.TabIndex = 1
-        Me.cmdTax.Text = "Select"
-        Me.cmdTax.UseVisualStyleBackColor = True
+        Me.cmdUser.Location = New System.Drawing.Point(347, 16)
+        Me.cmdUser.Name = "cmdUser"
+        Me.cmdUser.Size = New System.Drawing.Size(75, 23)
+        Me.cmdUser.TabIndex = 1
+        Me.cmdUser.Text = "Select"
+        Me.cmdUser.UseVisualStyleBackColor = True
         '
         'gbSite
         '
@@ -119,7 +119,7 @@
     End Sub
     Friend WithEvents gbUser As System.Windows.Forms.GroupBox
     Friend WithEvents lvwUser As System.Windows.Forms.ListView
-    Friend WithEvents cmdTax As System.Windows.Forms.Button
+    Friend WithEvents cmdUser As System.Windows.Forms.Button
     Friend WithEvents gbSite As System.Windows.Forms.GroupBox
     Friend WithEvents lvwSite As System.Windows.Forms.ListView
     Friend WithEvents cmdSite As System.Windows.Forms.Button

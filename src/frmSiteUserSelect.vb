@@ -2,7 +2,7 @@ Imports GalvoZa.BMXNet
 
 Public Class frmSiteUserSelect
 
-    Private Sub cmdRegisterProvider_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTax.Click
+    Private Sub cmdUser_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUser.Click
         sRPC = "BNI GET ALL PROVIDERS^" & P
         sOption = "Generic" : sTablePass = "Providers"
         ' sTablePass is also passed as the override, so it decides which table the popup reads.
@@ -11,7 +11,7 @@ Public Class frmSiteUserSelect
     End Sub
 
 
-    Private Sub cmdWhereFollowed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSite.Click
+    Private Sub cmdSite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSite.Click
         Dim sGroupBoxText As String = "Locations"
         Dim sTitle As String = "Locations"
         Dim sIndText As String = "Location Selected"
@@ -105,7 +105,7 @@ Skip:
     End Sub
 
     Private Sub frmSiteUserSelect_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If sCaller = "Group" Then cmdTax.Enabled = False
+        If sCaller = "Group" Then cmdUser.Enabled = False
         LoadHeaders()
         LoadDefaults()
     End Sub

@@ -12,7 +12,7 @@ Public Class frmTax
     ''' <summary>
     ''' Disables the edit buttons and loads the taxonomy combo before the user can pick anything.
     ''' </summary>
-    Private Sub frmFormTerm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTax_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Startup Subrountine when form loads
 
         System.Windows.Forms.Cursor.Current = BniLib.CursorWait

@@ -306,7 +306,7 @@ Public Class EntryTests
         Dim oDriver As New Driver()
         oDriver.SignOn("NURSE1", "NURSE1PW") _
             .Menu("Enter Activity Record") _
-            .PickFrom("cmdTax", "Provider", "EDUCATOR,ELLA", "Select Site/User") _
+            .PickFrom("cmdUser", "Provider", "EDUCATOR,ELLA", "Select Site/User") _
             .Answer("Select Site/User", Sub(f) Driver.Press(f, "cmdSite")) _
             .Answer("Locations", Sub(f)
                                      oSeen.Add(String.Join(",", Driver.Rows(f, "lvwTable")))

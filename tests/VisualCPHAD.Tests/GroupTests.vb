@@ -13,7 +13,7 @@ Public Module GroupSteps
         Return d.SignOn("NURSE1", "NURSE1PW") _
             .Menu(Group) _
             .Answer("Select Site/User", Sub(f)
-                                            oSite.Add(Driver.Rows(f, "lvwSite")(0) & " " & Driver.Rows(f, "lvwUser").Count & " " & Driver.Find(Of Button)(f, "cmdTax").Enabled)
+                                            oSite.Add(Driver.Rows(f, "lvwSite")(0) & " " & Driver.Rows(f, "lvwUser").Count & " " & Driver.Find(Of Button)(f, "cmdUser").Enabled)
                                             Driver.Press(f, "cmdOK")
                                         End Sub)
     End Function

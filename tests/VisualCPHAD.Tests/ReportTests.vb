@@ -54,7 +54,7 @@ Public Class ReportTests
     ''' Steps that open Report Status and pick the report on row nRow.
     ''' </summary>
     Private Shared Function OpenReport(ByVal d As Driver, ByVal nRow As Integer, Optional ByVal bOpen As Boolean = True) As Driver
-        If bOpen Then d.Answer("Visual CPHAD", Sub(f) Driver.PressItem(f, "tsbLetter"))
+        If bOpen Then d.Answer("Visual CPHAD", Sub(f) Driver.PressItem(f, "tsbRs"))
         Return d.Answer("Report Status Check", Sub(f) Driver.Find(Of ListView)(f, "lvwStatus").Items(nRow).Selected = True)
     End Function
 
@@ -79,7 +79,7 @@ Public Class ReportTests
         Dim sMenu As String = "Time Spent by Public Health Concern"
         Queue(oDriver.SignOn("NURSE1", "NURSE1PW").Menu(sMenu), sMenu, #11/1/2026#, #10/1/2026#, 0, "Begin Date must be before End Date")
         Queue(oDriver, sMenu, #10/1/2026#, #10/15/2026#, 0) _
-            .Answer("Visual CPHAD", Sub(f) Driver.PressItem(f, "tsbLetter")) _
+            .Answer("Visual CPHAD", Sub(f) Driver.PressItem(f, "tsbRs")) _
             .Answer("Report Status Check", Sub(f) sStatus = Driver.Rows(f, "lvwStatus")(0))
         OpenReport(oDriver, 0, False) _
             .Answer("Visual CPHAD", Sub(f) sReport = Output("CPHAD_PHC_1")) _

@@ -225,16 +225,16 @@ Public Class clsRPMSDate
         Dim ampm1 As String
 
         'convert timevalue to FMDate
-        Dim c1 As String = clsRPMSFunction.GetPiece(sTimeValue, " ", 1, "")
-        Dim c2 As String = clsRPMSFunction.GetPiece(sTimeValue, " ", 2, "")
+        Dim sDate As String = clsRPMSFunction.GetPiece(sTimeValue, " ", 1, "")
+        Dim sTime As String = clsRPMSFunction.GetPiece(sTimeValue, " ", 2, "")
         ' A value with a date but no time is taken as midnight.
-        If c2 = "" Then c2 = "12:00:00 AM"
+        If sTime = "" Then sTime = "12:00:00 AM"
 
-        m1 = clsRPMSFunction.GetPiece(c1, "/", 1, "")
-        d1 = clsRPMSFunction.GetPiece(c1, "/", 2, "")
-        y1 = clsRPMSFunction.GetPiece(c1, "/", 3, "")
+        m1 = clsRPMSFunction.GetPiece(sDate, "/", 1, "")
+        d1 = clsRPMSFunction.GetPiece(sDate, "/", 2, "")
+        y1 = clsRPMSFunction.GetPiece(sDate, "/", 3, "")
 
-        Dim sPart As String = clsRPMSFunction.GetPiece(c2, " ", 1, "")
+        Dim sPart As String = clsRPMSFunction.GetPiece(sTime, " ", 1, "")
         ' The AM/PM marker is the third space-separated piece of the whole input, as in "3/5/2023
         ' 2:30:00 PM". With no marker, AM is assumed.
         ampm1 = clsRPMSFunction.GetPiece(sTimeValue, " ", 3, "")
@@ -334,20 +334,20 @@ Public Class clsRPMSDate
         Dim sHr As String
         Dim sMin As String
         Dim sSecs As String
-        Dim sTemp As String
+        Dim sAmPm As String
 
         sHr = clsRPMSFunction.GetPiece(sTimeStamp, ":", 1, "")
         sMin = clsRPMSFunction.GetPiece(sTimeStamp, ":", 2, "")
         ' The seconds end at the space before an AM/PM marker.
         sSecs = clsRPMSFunction.GetPiece(clsRPMSFunction.GetPiece(sTimeStamp, ":", 3, ""), " ", 1, "")
         ' The AM/PM marker is the second space-separated piece of a value such as "2:30:15 PM".
-        sTemp = clsRPMSFunction.GetPiece(sTimeStamp, " ", 2, "")
+        sAmPm = clsRPMSFunction.GetPiece(sTimeStamp, " ", 2, "")
 
 
         ' 12 PM is noon and 12 AM midnight, hour 00.
-        If sTemp = "PM" AndAlso sHr < 12 Then
+        If sAmPm = "PM" AndAlso sHr < 12 Then
             sHr = sHr + 12
-        ElseIf sTemp = "AM" AndAlso sHr = 12 Then
+        ElseIf sAmPm = "AM" AndAlso sHr = 12 Then
             sHr = 0
         End If
 

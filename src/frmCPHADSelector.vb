@@ -219,7 +219,7 @@ Public Class frmCPHADSelector
         Dim objItem As ListViewItem
         Dim checkstring As String = ""
         Dim checkCount As Integer = 0
-        Dim alib As frmResult
+        Dim objResult As frmResult
         For Each objItem In lvwCPHAD.Items
             If objItem.Checked Then
                 checkCount = checkCount + 1
@@ -237,8 +237,8 @@ Public Class frmCPHADSelector
         End If
         Try
             BniLib.sRPC = "BNI DISPLAY CPHD RECORD" & "^" & checkstring
-            alib = New frmResult
-            alib.ShowDialog()
+            objResult = New frmResult
+            objResult.ShowDialog()
         Catch ex As Exception
             clsRPMSUtil.GenericError(ex, BniLib.sRPC)
         End Try

@@ -216,31 +216,21 @@ Public Class frmTax
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         'Save Taxonomy
         Dim lvItem As ListViewItem
-        Dim nItemCount As Integer
-        nItemCount = lvwTermSel.Items.Count
-        Dim nCount As Integer = 0
-        Dim sRPC As String = "ATX SAVE TAXONOMY"
         Dim sTaxpop As String
         Dim sTaxpop1 As String
         Dim sTaxonomy As String
-        Dim nPackage As String
-        ' This local hides the public sReadWrite field, so assignments in this routine never
-        ' change the access state that the other handlers check.
-        Dim sReadWrite As String
-        Dim sTemp As String
-        Dim ssTemp As String
+        Dim sTaxFile As String
+        Dim sSaveCall As String
 
         'Get Selected Taxonomy
         sTaxpop = cbTaxonomy.Text
         sTaxonomy = clsRPMSFunction.GetPiece(sTaxpop, "(", 1, "")
         sTaxpop1 = clsRPMSFunction.GetPiece(sTaxpop, "(", 2, "")
-        nPackage = clsRPMSFunction.GetPiece(sTaxpop1, "/", 1, "")
-        sReadWrite = clsRPMSFunction.GetPiece(clsRPMSFunction.GetPiece(sTaxpop1, "/", 2, ""), "/", 1, "")
-        sTemp = clsRPMSFunction.GetPiece(clsRPMSFunction.GetPiece(sTaxpop1, "/", 3, ""), ")", 1, "")
+        sTaxFile = clsRPMSFunction.GetPiece(clsRPMSFunction.GetPiece(sTaxpop1, "/", 2, ""), "/", 1, "")
         ' The combo text is split the same way as on selection. For "X(A/B/C)" the taxonomy is
-        ' "X", the first slash piece is "A", the second is "B" and the third, cut at ")", is "C".
-        ' The message starts as "ATX SAVE TAXONOMY^X", then P, then the second piece.
-        ssTemp = "ATX SAVE TAXONOMY^" + sTaxonomy + BniLib.P + sReadWrite
+        ' "X" and its file the second slash piece, "B". The message starts as
+        ' "ATX SAVE TAXONOMY^X", then P, then the file.
+        sSaveCall = "ATX SAVE TAXONOMY^" + sTaxonomy + BniLib.P + sTaxFile
 
         'Assemble RPC Paramters
 
@@ -249,15 +239,14 @@ Public Class frmTax
             For Each lvItem In lvwTermSel.Items
                 ' Reads the hidden second column of every row, so each row in lvwTermSel must
                 ' carry at least two columns. Only the text before the first "-" is sent.
-                sReadWrite = clsRPMSFunction.GetPiece(lvItem.SubItems(1).Text, "-", 1, "")
-                ssTemp = ssTemp + BniLib.P + sReadWrite
+                sSaveCall = sSaveCall + BniLib.P + clsRPMSFunction.GetPiece(lvItem.SubItems(1).Text, "-", 1, "")
             Next lvItem
 
             sbrStatus.Panels(1).Text = "Saving..."
 
             BniLib.sOption = "Generic"
             BniLib.sTablePass = "Result"
-            BniLib.sRPC = ssTemp
+            BniLib.sRPC = sSaveCall
             ' Sends the assembled save message through the same table mechanism used for loading,
             ' with its output going to the table "Result".
             clsRPMSData.CheckTable(BniLib.sTablePass, BniLib.sOption, 2, False)  'Create RPC to Save
@@ -302,7 +291,7 @@ Public Class frmTax
     Private Sub cmdSingleAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSingleAdd.Click
         'Add Single Item to Selected Taxonomy
         Dim lvItem As ListViewItem
-        Dim sTemp As ListViewItem
+        Dim lvSelItem As ListViewItem
         Dim nCount As Integer
         Dim nItemCount As Integer
         Dim nColCount As Integer
@@ -320,8 +309,8 @@ Public Class frmTax
                 Exist = False
                 If lvItem.Selected Then
                     ' Duplicates are detected by display text only, not by IEN.
-                    For Each sTemp In lvwTermSel.Items
-                        If sTemp.Text = lvItem.Text Then
+                    For Each lvSelItem In lvwTermSel.Items
+                        If lvSelItem.Text = lvItem.Text Then
                             Exist = True
                         End If
                     Next
@@ -353,8 +342,8 @@ Public Class frmTax
         For Each lvitem In lvwTermAll.Items
             ' An item already selected is skipped, as > skips it.
             Dim Exist As Boolean = False
-            For Each sTemp As ListViewItem In lvwTermSel.Items
-                If sTemp.Text = lvitem.Text Then Exist = True
+            For Each lvSelItem As ListViewItem In lvwTermSel.Items
+                If lvSelItem.Text = lvitem.Text Then Exist = True
             Next
             If Not Exist Then lvwTermSel.Items.Add(CType(lvitem.Clone(), ListViewItem))
         Next lvitem
@@ -393,7 +382,7 @@ Public Class frmTax
         Else
             Dim lvItem As ListViewItem
             Dim nItemCount As Integer
-            Dim sTemp As ListViewItem
+            Dim lvSelItem As ListViewItem
             Dim nCount As Integer
             Dim nColCount As Integer
             nItemCount = lvwTermAll.Items.Count
@@ -407,8 +396,8 @@ Public Class frmTax
             For Each lvItem In lvwTermAll.Items
                 Exist = False
                 If lvItem.Selected Then
-                    For Each sTemp In lvwTermSel.Items
-                        If sTemp.Text = lvItem.Text Then
+                    For Each lvSelItem In lvwTermSel.Items
+                        If lvSelItem.Text = lvItem.Text Then
                             Exist = True
                         End If
                     Next
@@ -428,13 +417,13 @@ Public Class frmTax
             cmdSave.Enabled = True
 
             Dim lvItem2 As ListViewItem
-            Dim sTemp2 As ListViewItem
+            Dim lvSelItem2 As ListViewItem
 
             For Each lvItem2 In lvwTermAll.Items
                 Exist = False
                 If lvItem2.Selected Then
-                    For Each sTemp2 In lvwTermSel.Items
-                        If sTemp2.Text = lvItem2.Text Then
+                    For Each lvSelItem2 In lvwTermSel.Items
+                        If lvSelItem2.Text = lvItem2.Text Then
                             Exist = True
                         End If
                     Next
@@ -538,7 +527,7 @@ Public Class frmTax
         Dim sTaxpop As String
         Dim sTaxpop1 As String
         Dim sTaxonomy As String
-        Dim nPackage As String
+        Dim sTaxFile As String
         Dim sParentFile As String
 
         'Initialize Variables
@@ -570,12 +559,12 @@ Public Class frmTax
 
         ' The second slash piece is passed on as the taxonomy file, and the third, cut at ")", is
         ' the parent file.
-        nPackage = clsRPMSFunction.GetPiece(clsRPMSFunction.GetPiece(sTaxpop1, "/", 2, ""), "/", 1, "")
+        sTaxFile = clsRPMSFunction.GetPiece(clsRPMSFunction.GetPiece(sTaxpop1, "/", 2, ""), "/", 1, "")
         sParentFile = clsRPMSFunction.GetPiece(clsRPMSFunction.GetPiece(sTaxpop1, "/", 3, ""), ")", 1, "")
 
         Try
 
-            CallProgressBar(sTaxonomy, sReadWrite, nPackage, sParentFile)
+            CallProgressBar(sTaxonomy, sReadWrite, sTaxFile, sParentFile)
 
         Catch ex As Exception
             clsRPMSUtil.GenericError(ex, sRPC)
@@ -585,9 +574,9 @@ Public Class frmTax
 
     ''' <summary>
     ''' The globals set here must be assigned before the RPC string below is built, because that
-    ''' string reads them. The parameter sTaxFile receives the package piece from the caller.
+    ''' string reads them.
     ''' </summary>
-    Private Sub CallProgressBar(ByVal sStr1 As String, ByVal sReadWrite As String, ByVal sTaxFile As String, ByVal sParentFile As String)
+    Private Sub CallProgressBar(ByVal sTaxName As String, ByVal sReadWrite As String, ByVal sTaxFile As String, ByVal sParentFile As String)
         ' this subroutine loads in the progress bar, but it ALSO initializes the global file variables used by the RPC functions.
 
         System.Windows.Forms.Cursor.Current = BniLib.CursorWait
@@ -596,7 +585,7 @@ Public Class frmTax
 
             UpdateStatusBar("Loading ListView Boxes, Stand By...")
             ' make global vars equal to the parm subroutine variables.
-            BniLib.sTaxonomyName = sStr1
+            BniLib.sTaxonomyName = sTaxName
             BniLib.sTaxonomyFile = sTaxFile
 
             'Populate ListBox All from Package/Parent File

@@ -394,7 +394,7 @@ Partial Public Class frmPopUpTable
 
     Private Sub cmdSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
         Dim sFrom, sTo, sMax As String
-        Dim bLoad As Integer
+        Dim nAns As Integer
 
         ' A preloaded table is searched in memory only, with no call to the server.
         If bPreLoadTable = True Then
@@ -402,9 +402,9 @@ Partial Public Class frmPopUpTable
             Exit Sub
         End If
         If txtBeginSearch.Text = "" Then
-            bLoad = MessageBox.Show("Do you wish to load the entire table, it could take a few moments?", "Are You Sure?", MessageBoxButtons.YesNo)
+            nAns = MessageBox.Show("Do you wish to load the entire table, it could take a few moments?", "Are You Sure?", MessageBoxButtons.YesNo)
         End If
-        If bLoad = vbNo Then
+        If nAns = vbNo Then
             Exit Sub
         End If
         sFrom = txtBeginSearch.Text

@@ -171,17 +171,17 @@ Public Class frmPopUpTableSingle
     End Sub
 
     Private Sub cmdSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
-        Dim nBlank As Integer
+        Dim nAns As Integer
         If bPreLoadTable Then
             DoSearchLoadedTable()
             Exit Sub
         End If
 
         If txtBeginSearch.Text = "" Then
-            nBlank = MessageBox.Show("Do you wish to load the entire table, it could take a few moments?", "Are You Sure?", MessageBoxButtons.YesNo)
+            nAns = MessageBox.Show("Do you wish to load the entire table, it could take a few moments?", "Are You Sure?", MessageBoxButtons.YesNo)
         End If
 
-        If nBlank = System.Windows.Forms.DialogResult.No Then Exit Sub
+        If nAns = System.Windows.Forms.DialogResult.No Then Exit Sub
 
         Dim sBegin As String = txtBeginSearch.Text
         Dim sEnd As String = txtEndSearch.Text

@@ -42,7 +42,7 @@ Public Class frmSiteSelect
       Dim iRows As Integer = 0
       'BNI GET SITE PARAMETERS
       Try
-         sRPC = NSBMXADOSS("BNI GET SITE PARAMETERS", , , , , "9999999")
+         sRPC = nsbmxadoss("BNI GET SITE PARAMETERS", , , , , "9999999")
          sTablePass = "SiteParametersbmx"
          sOption = "Generic"
          CheckTable(sTablePass, sOption, "2")
